@@ -27,7 +27,7 @@ Partial Public Class DBigCalculator
         Else
             st = Trim$(Str$(a.m(0)))
             xle = CShort(Len(st))
-            st = st & Trim$(Right$("0000000000" & Trim$(Str$(a.m(1))), 10) & Right$("0000000000" & Trim$(Str$(a.m(2))), 10))
+            st = st & Trim$(Strings.Right("0000000000" & Trim$(Str$(a.m(1))), 10) & Strings.Right("0000000000" & Trim$(Str$(a.m(2))), 10))
             ' The digit count of the first chunk places the point. With e from -9 to 0 and at
             ' least one digit left before the point, no exponent is used: m(0)=123, e=-1 gives
             ' "12.3". Otherwise one digit stays before the point and the exponent takes the rest:
@@ -39,18 +39,18 @@ Partial Public Class DBigCalculator
                 xe = xe + xle - 1
                 xle = 1
             End If
-            st = Left$(st, xle) & "." & Mid$(st, xle + 1)
+            st = Strings.Left(st, xle) & "." & Mid$(st, xle + 1)
             If a.s < 0 Then st = "-" & st
             ' Trailing zeros are dropped but the point stays, so 123 shows as "123.".
-            Do While Right$(st, 1) = "0"
-                st = Left$(st, Len(st) - 1)
+            Do While Strings.Right(st, 1) = "0"
+                st = Strings.Left(st, Len(st) - 1)
             Loop
         End If
 
         xle = CShort(Len(st))
         ' The 15-character limit counts the sign and the point. The exponent is kept apart in es
         ' and is never cut.
-        If xle > 15 Then st = Left$(st, 15)
+        If xle > 15 Then st = Strings.Left(st, 15)
 
         If xe > 0 Then
             es = "e+" & Trim$(Str$(xe))
@@ -70,7 +70,7 @@ Partial Public Class DBigCalculator
 
         ProcessValue(Xn(nx), lbPlef, ltme)
         ' For example, nx 5 gives "X05".
-        lbP(NlbP, 0) = "X" & Right$("0" & Trim$(Str$(nx)), 2)   '記入２文字にする.
+        lbP(NlbP, 0) = "X" & Strings.Right("0" & Trim$(Str$(nx)), 2)   '記入２文字にする.
         lbP(NlbP, 1) = lbPlef
         lbP(NlbP, 2) = ltme
         lbP(NlbP, 3) = XnSt(nx)
@@ -142,7 +142,7 @@ Partial Public Class DBigCalculator
 
     Private Sub cmbClearEntry_Click(sender As Object, e As EventArgs) Handles cmbClearEntry.Click
         '逐次計算で入力値を消去する
-        If Right$(cmbBack.Tag, 4) = "Edit" Then Return
+        If Strings.Right(cmbBack.Tag, 4) = "Edit" Then Return
 
         If tbFormula.SelectionLength <> 0 And lbIR.Text = "数式の入力中" Then
             ' A reply of 2 abandons the clear.
@@ -162,7 +162,7 @@ Partial Public Class DBigCalculator
                 Return
             End If
 
-            If Left$(lbIR.Text, 5) <> "Input" And Left$(lbIR.Text, 15) <> " Recalled Memo." Then Return
+            If Strings.Left(lbIR.Text, 5) <> "Input" And Strings.Left(lbIR.Text, 15) <> " Recalled Memo." Then Return
             lbIR.Text = "Input"
             tbNum.Text = ""
         End If
@@ -171,7 +171,7 @@ Partial Public Class DBigCalculator
     Private Sub cmbBack_Click(sender As Object, e As EventArgs) Handles cmbBack.Click
         'BACK SPACE
 
-        If Right$(cmbBack.Tag, 4) = "Edit" Then Return
+        If Strings.Right(cmbBack.Tag, 4) = "Edit" Then Return
         If lbIR.Text = "Input" Then 'Bachコマンドは入力時のみONである
 
             Dim xe As String = RTrim$(tbNum.Text)
@@ -181,7 +181,7 @@ Partial Public Class DBigCalculator
             Dim xlen As Short = CShort(Len(xe))
             If xlen = 0 Then Return
 
-            tbNum.Text = Left$(xe, xlen - 1)
+            tbNum.Text = Strings.Left(xe, xlen - 1)
         ElseIf lbIR.Text = "数式の入力中" Then
 
             ' Trailing spaces are dropped before the last character, so "X01 " loses its space and
@@ -190,7 +190,7 @@ Partial Public Class DBigCalculator
             Dim xlen As Short = CShort(Len(xe))
             If xlen = 0 Then Return
 
-            tbFormula.Text = Left$(xe, xlen - 1)
+            tbFormula.Text = Strings.Left(xe, xlen - 1)
             tbFormula.Focus()
             tbFormula.SelectionStart = Len(tbFormula.Text)
             tbFormula.ScrollToCaret()
@@ -201,7 +201,7 @@ Partial Public Class DBigCalculator
         '上からcmbNumPAI,cmbNumPM,cmbNum1Byx,cmbNumAdd（数字テンキー）,cmbCalce（逆関数の実行）,cmbCal1,cmbCal2のコマンドの RunAction 'に .'入っています
         '逐次計算のボタン処理
 
-        If Right$(cmbBack.Tag, 4) = "Edit" Then Return
+        If Strings.Right(cmbBack.Tag, 4) = "Edit" Then Return
 
         If lbMode.Text = "逐次計算" Then
             If CtbAct = "n1" Then
@@ -220,11 +220,11 @@ Partial Public Class DBigCalculator
             ElseIf CtbAct = "n1Byx" Then
                 If tbNum.Text = "" Then Return
                 Call cmbNum1Byx()
-            ElseIf Left$(CtbAct, 2) = "c2" Then
+            ElseIf Strings.Left(CtbAct, 2) = "c2" Then
                 Call cmbCal2(CtbChar, CtbAct)
-            ElseIf Left$(CtbAct, 2) = "c1" Then
+            ElseIf Strings.Left(CtbAct, 2) = "c1" Then
                 Call cmbCal1(CtbChar, CtbAct)
-            ElseIf Left$(CtbAct, 2) = "ce" Then
+            ElseIf Strings.Left(CtbAct, 2) = "ce" Then
                 Call cmbCalce(CtbChar, CtbAct)
             End If
             tbFormula.SelectionStart = Len(tbFormula.Text)
@@ -232,7 +232,7 @@ Partial Public Class DBigCalculator
         Else
             '数式処理の処理
             If CtbAct = "n1" Then
-                If lbIR.Text = "Input" Or Left$(lbIR.Text, 15) = " Recalled Memo." Then
+                If lbIR.Text = "Input" Or Strings.Left(lbIR.Text, 15) = " Recalled Memo." Then
                     ' And binds tighter than Or here as well, so only the second-point check
                     ' depends on "Input".
                     If (lbIR.Text = "Input" And
@@ -261,7 +261,7 @@ Partial Public Class DBigCalculator
                     Return
                 End If
             ElseIf CtbAct = "cee" Then
-                If Left$(lbIR.Text, 4) = "計算結果" Then
+                If Strings.Left(lbIR.Text, 4) = "計算結果" Then
                     tbNum.Text = ""
                     lbX.Text = ""
                     lbIR.Text = "数式の入力中"
@@ -271,7 +271,7 @@ Partial Public Class DBigCalculator
                     tbFormula.SelectionLength = 0
                     tbFormula.SelectionStart = Len(tbFormula.Text)
 
-                ElseIf Left$(lbIR.Text, 5) <> "Input" And Left$(lbIR.Text, 15) <> " Recalled Memo." And tbFormula.Text <> "" Then
+                ElseIf Strings.Left(lbIR.Text, 5) <> "Input" And Strings.Left(lbIR.Text, 15) <> " Recalled Memo." And tbFormula.Text <> "" Then
 
 #Disable Warning BC42016 ' 暗黙的な変換 'ルートオブジェクト' から 'TextBox' です。
                     cmbMemoClear.Text = "MC"
@@ -303,7 +303,7 @@ Partial Public Class DBigCalculator
                         Else
                             nx2 = 1
                             nx = nxs(nx2)
-                            lbX.Text = "X" & Right$("0" & CStr(nx), 2)
+                            lbX.Text = "X" & Strings.Right("0" & CStr(nx), 2)
                             lbIR.Text = " Recalled Memo.X"
                             If Xn(nx).x <> 1 Then
                                 tbNum.Text = SjToMj_X2C(Xn(nx))
@@ -314,7 +314,7 @@ Partial Public Class DBigCalculator
                     Else
                         Return
                     End If
-                ElseIf Left$(lbIR.Text, 5) = "Input" Or Left$(lbIR.Text, 15) = " Recalled Memo." Then
+                ElseIf Strings.Left(lbIR.Text, 5) = "Input" Or Strings.Left(lbIR.Text, 15) = " Recalled Memo." Then
                     ' A recalled memory value was already stored in Xn by the recall button, so
                     ' only typed input is read from the box.
                     If lbIR.Text = "Input" Then Xn(nx) = NumBox()
@@ -326,7 +326,7 @@ Partial Public Class DBigCalculator
                         lbIR.Text = "Input Terminated"
                         Call ExecFormula(tbFormula.Text)
                     Else
-                        lbX.Text = "X" & Right$("0" & CStr(nx), 2)
+                        lbX.Text = "X" & Strings.Right("0" & CStr(nx), 2)
                         tbNum.Text = ""
                         lbIR.Text = " Recalled Memo.X"
                         If Xn(nx).x <> 1 Then
@@ -386,7 +386,7 @@ Partial Public Class DBigCalculator
         'メモリの呼び出し
         Dim n As Short
         If lbMode.Text = "逐次計算" Then
-            If Left$(lbIR.Text, 5) <> "Input" Then Call TopNum()
+            If Strings.Left(lbIR.Text, 5) <> "Input" Then Call TopNum()
         ElseIf lbIR.Text = "数式の入力中" Then
             tbFormula.Text = tbFormula.Text & " A"
             tbFormula.Focus()
@@ -397,7 +397,7 @@ Partial Public Class DBigCalculator
         lbIR.Text = " Recalled Memo."
         tbNum.Text = SjToMj_X2C(MemoAE(0))
         ' In step mode lbX shows "数値", and Val of that gives 0, so the recall goes into Xn(0).
-        n = CShort(Val(Right$(lbX.Text, 2)))
+        n = CShort(Val(Strings.Right(lbX.Text, 2)))
         Xn(n) = MemoAE(0)
         XnSt(n) = XnStSet(lbIR.Text)
     End Sub
@@ -411,7 +411,7 @@ Partial Public Class DBigCalculator
                 Call MsgBoxBC(" 度分秒表示のときはメモリ加算できません。", 0 + 0, "メモリへの加算")
                 Return
             End If
-            n = CShort(Val(Right$(lbX.Text, 2)))
+            n = CShort(Val(Strings.Right(lbX.Text, 2)))
             ' An x of 0 means Xn holds a value that is used as is. Otherwise the text in the box
             ' is parsed.
             If Xn(n).x = 0 Then
@@ -462,7 +462,7 @@ Partial Public Class DBigCalculator
             Call MsgBoxBC("Ｘ変数は00～99使用済みです、Xのみを記入します。", 0 + 0, "未使用Ｘ変数の記入")
             nz = " X"
         Else
-            nz = " X" & Right$("0" & CStr(n), 2)
+            nz = " X" & Strings.Right("0" & CStr(n), 2)
         End If
         tbFormula.Text = tbFormula.Text & nz
         tbFormula.Focus()
@@ -596,7 +596,7 @@ Partial Public Class DBigCalculator
         Dim code As Short = Asc(e.KeyChar)      '0～66,96～122
         Dim n As Short
 
-        If (lbMode.Text = "逐次計算" Or lbMode.Text = "数式計算" And (lbIR.Text = "Input" Or Left$(lbIR.Text, 15) = " Recalled Memo.")) And (code >= 33 And code <= 122) Then
+        If (lbMode.Text = "逐次計算" Or lbMode.Text = "数式計算" And (lbIR.Text = "Input" Or Strings.Left(lbIR.Text, 15) = " Recalled Memo.")) And (code >= 33 And code <= 122) Then
             ' Lower-case letters 97 to 122 are folded to upper case so one table entry serves
             ' both. A negative entry means the character has no button.
             If code >= 97 Then code -= 32S
