@@ -553,6 +553,40 @@ Module BaseFunc
     End Function
 
     ''' <summary>
+    ''' Multiplies two values word by word. Multipl_RFSub splits each word pair's product into a high
+    ''' part at index i+j and a low part at i+j+1, so e grows by 10 as in MultiplD_RF. One extra word
+    ''' is kept until the carries are done, so a head product below 1e10 loses no digit when the
+    ''' words move up. The result takes the larger size; both operands are normalized in place.
+    ''' </summary>
+    Public Function Multipl_RF(ByRef a As XGFloat, ByRef b As XGFloat) As XGFloat
+        Dim Nsize As Short, c As XGFloat, w() As Double, int1 As Integer, int2 As Integer
+        Dim Y1 As Double, Y2 As Double, KeepZ As Double
+        Nsize = Maxn_RF(a, b) : c = New XGFloat(Nsize) : ReDim w(Nsize + 4)
+
+        Arrange_RF(a) : Arrange_RF(b)
+        If a.x <= -1 Or b.x <= -1 Then c.x = -1 : Return c 'Return on error code
+        If a.s = 0 Or b.s = 0 Then Return c 'multiplied by 0
+
+        For int1 = 0 To a.n + 3
+            For int2 = 0 To b.n + 3
+                If int1 + int2 > Nsize + 4 Then Exit For
+                Multipl_RFSub(a.m(int1), b.m(int2), Y1, Y2)
+                w(int1 + int2) += Y1
+                If int1 + int2 < Nsize + 4 Then w(int1 + int2 + 1) += Y2
+            Next int2
+        Next int1
+        For int1 = Nsize + 4 To 1 Step -1 'CARRY MANAGEMENT
+            KeepZ = Int(w(int1) / c10e10) : w(int1) -= KeepZ * c10e10 : w(int1 - 1) += KeepZ
+        Next int1
+
+        int2 = IIf(w(0) = 0.0#, 1, 0)
+        For int1 = 0 To Nsize + 3 : c.m(int1) = w(int1 + int2) : Next int1
+        c.s = a.s * b.s : c.e = a.e + b.e + 10 - 10 * int2
+        Arrange_RF(c)
+        Return c
+    End Function
+
+    ''' <summary>
     ''' Multiplies a by a Double b that must fit in one word (below 1e10), because Multipl_RFSub
     ''' splits both factors into 5-digit halves. A negative b flips the sign, and b = 0 gives zero.
     ''' </summary>
@@ -617,6 +651,63 @@ Module BaseFunc
         d = Math.Round(d + aL)  'Solve the problem caused by data loss during sum operation.
         If d > c10e10 Then c += 1.0# : d -= c10e10  'Carry management
     End Sub
+    ''' <summary>
+    ''' Divides a by b through long division, one 10-digit word of the quotient at a time, so every
+    ''' kept word is exact (truncated). Each word is estimated from the leading words as a Double,
+    ''' its multiple of b is taken off the remainder by Div_RFSub, and a remainder that went negative,
+    ''' or is still b or more, moves the word by one. One extra word is worked out, as in DivD_RF, for
+    ''' a quotient whose head word is empty. A zero b shows a message and sets the flag, as DivD_RF
+    ''' does. Both operands are normalized in place.
+    ''' </summary>
+    Public Function Div_RF(ByRef a As XGFloat, ByRef b As XGFloat) As XGFloat
+        Dim Nsize As Short, c As XGFloat, r() As Double, d() As Double, q() As Double
+        Dim k As Integer, j As Integer, nw As Integer
+        Nsize = Maxn_RF(a, b) : c = New XGFloat(Nsize) : nw = Nsize + 4
+        ReDim r(2 * nw + 1), d(nw - 1), q(nw)
+
+        Arrange_RF(a) : Arrange_RF(b)
+        If a.x <= -1 Or b.x <= -1 Then c.x = -1 : Return c 'Return on error code
+        If b.s = 0 Then c.x = -1 : MsgBox("多倍長数のゼロでの除算エラー") : Return c
+        If a.s = 0 Then Return c
+
+        ' r(k + 1) holds remainder word k, so r(0) is the empty word above the dividend.
+        For j = 0 To nw - 1
+            If j <= a.n + 3 Then r(j + 1) = a.m(j)
+            If j <= b.n + 3 Then d(j) = b.m(j)
+        Next j
+        For k = 0 To nw
+            q(k) = Fix((r(k) * c10e10 + r(k + 1) + r(k + 2) / c10e10) / (d(0) + d(1) / c10e10))
+            Div_RFSub(r, d, k, q(k))
+            ' The Double estimate can be one off either way.
+            While r(k) < 0.0# : q(k) -= 1.0# : Div_RFSub(r, d, k, -1.0#) : End While
+            Do
+                j = 0
+                While j < nw AndAlso r(k + j + 1) = d(j) : j += 1 : End While
+                If r(k) = 0.0# AndAlso j < nw AndAlso r(k + j + 1) < d(j) Then Exit Do
+                q(k) += 1.0# : Div_RFSub(r, d, k, 1.0#)
+            Loop
+        Next k
+
+        j = IIf(q(0) = 0.0#, 1, 0)
+        For k = 0 To Nsize + 3 : c.m(k) = q(k + j) : Next k
+        c.s = a.s * b.s : c.e = a.e - b.e - 10 * j
+        Arrange_RF(c)
+        Return c
+    End Function
+
+    Private Sub Div_RFSub(ByRef r() As Double, ByRef d() As Double, ByVal k As Integer, ByVal f As Double)
+        ' Takes f·d off the remainder r with d's head at word k, then brings every word below k back
+        ' to 0 ≤ word < 1e10; the borrow or carry is left in r(k).
+        Dim j As Integer, Y1 As Double, Y2 As Double, KeepZ As Double
+        For j = 0 To UBound(d)
+            Multipl_RFSub(Math.Abs(f), d(j), Y1, Y2)
+            r(k + j) -= Math.Sign(f) * Y1 : r(k + j + 1) -= Math.Sign(f) * Y2
+        Next j
+        For j = k + UBound(d) + 1 To k + 1 Step -1
+            KeepZ = Int(r(j) / c10e10) : r(j) -= KeepZ * c10e10 : r(j - 1) += KeepZ
+        Next j
+    End Sub
+
     ''' <summary>
     ''' Divides a by a Double b through long division, one 10-digit word at a time. A negative b
     ''' flips the sign. b = 0 shows a message and sets the error flag.
