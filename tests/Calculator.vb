@@ -1,0 +1,152 @@
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program as its own start does (My.Application creating DBigCalculator) on an STA
+''' thread of its own, and works its forms on that thread, where the default instances live.
+''' While an action waits in a modal window, each answer acts there in turn: a String clicks that
+''' button of the open message box, an Action runs once a dialog of the program is active.
+''' </summary>
+Friend NotInheritable Class Calculator
+    Implements IDisposable
+
+    Private Const Patience As Integer = 30000
+    Private ReadOnly thread As Thread
+    Private ReadOnly loaded As New ManualResetEventSlim
+    Private main As DBigCalculator
+
+    ''' <summary>The calculator's default instance; read it only inside an action.</summary>
+    Public Shared ReadOnly Property F As DBigCalculator
+        Get
+            Return My.MyProject.Forms.DBigCalculator
+        End Get
+    End Property
+
+    ''' <summary>The dialog of type T that is open now; read it only inside an action.</summary>
+    Public Shared Function Dialog(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().Single()
+    End Function
+
+    ''' <summary>A first start: the settings are forgotten and the notice is accepted.</summary>
+    Public Shared Function FirstStart() As Calculator
+        Forget()
+        Return New Calculator("Yes")
+    End Function
+
+    ''' <summary>Sets the saved settings back to their defaults, as for a new user.</summary>
+    Public Shared Sub Forget()
+        ' Mono's Reset leaves values that an earlier process saved, so each one is set back here.
+        For Each p As Configuration.SettingsProperty In My.MySettings.Default.Properties
+            My.MySettings.Default(p.Name) = p.DefaultValue
+        Next
+        My.MySettings.Default.Save()
+    End Sub
+
+    ''' <summary>
+    ''' Starts the program and answers what its start shows (the notice). The default instance that
+    ''' OnCreateMainForm hands to the application is watched for Shown, which follows its Load.
+    ''' </summary>
+    Public Sub New(ParamArray answers() As Object)
+        thread = New Thread(Sub()
+                                main = F
+                                AddHandler main.Shown, Sub() loaded.Set()
+                                My.MyProject.Application.Run(New String() {})
+                            End Sub)
+        thread.SetApartmentState(ApartmentState.STA)
+        thread.IsBackground = True
+        thread.Start()
+        Dim limit = Date.Now.AddMilliseconds(Patience)
+        Do Until main IsNot Nothing AndAlso main.IsHandleCreated
+            If Date.Now > limit Then Throw New TimeoutException("the calculator did not start")
+            Thread.Sleep(20)
+        Loop
+        Said = Answer(Nothing, answers)
+        Do Until loaded.IsSet OrElse Not thread.IsAlive
+            If Date.Now > limit Then Throw New TimeoutException("the calculator was not shown")
+            Thread.Sleep(20)
+        Loop
+    End Sub
+
+    ''' <summary>The message boxes answered by the last call, as "title: text".</summary>
+    Public Property Said As List(Of String)
+
+    ''' <summary>True once the program has ended (its main form closed and its thread done).</summary>
+    Public ReadOnly Property Ended As Boolean
+        Get
+            Return thread.Join(Patience)
+        End Get
+    End Property
+
+    ''' <summary>Runs act on the program's thread and answers what it shows; returns Said.</summary>
+    Public Function Run(act As Action, ParamArray answers() As Object) As List(Of String)
+        Dim done = main.BeginInvoke(act)
+        Said = Answer(done, answers)
+        If Not done.AsyncWaitHandle.WaitOne(Patience) Then
+            Dim open = OnUi(Function() String.Join(" / ", Application.OpenForms.Cast(Of Form).Select(Function(w) Shown(w))))
+            Throw New TimeoutException("still waiting in: " & open)
+        End If
+        main.EndInvoke(done)
+        Return Said
+    End Function
+
+    ''' <summary>Reads a value on the program's thread.</summary>
+    Public Function [Get](Of T)(read As Func(Of T)) As T
+        Return OnUi(read)
+    End Function
+
+    Private Function OnUi(Of T)(read As Func(Of T)) As T
+        Return DirectCast(main.Invoke(read), T)
+    End Function
+
+    Private Function Answer(done As IAsyncResult, answers() As Object) As List(Of String)
+        Dim answered As New List(Of String)
+        For Each a In answers
+            Dim limit = Date.Now.AddMilliseconds(Patience)
+            Do
+                Dim acted = OnUi(Function() Act(a, answered))
+                If acted Then Exit Do
+                If Date.Now > limit OrElse (done IsNot Nothing AndAlso done.IsCompleted) Then
+                    Throw New InvalidOperationException("nothing to answer with " & a.ToString() & " after " & String.Join(" | ", answered) & " in " & OnUi(Function() String.Join(" / ", Application.OpenForms.Cast(Of Form).Select(Function(w) w.GetType().Name & " " & Shown(w)))))
+                End If
+                Thread.Sleep(20)
+            Loop
+        Next
+        Return answered
+    End Function
+
+    ' On the program's thread: clicks the button titled a in an open message box, or runs the action
+    ' a once a dialog of the program is the active form.
+    Private Function Act(a As Object, answered As List(Of String)) As Boolean
+        For Each w As Form In Application.OpenForms
+            If IsBox(w) And TypeOf a Is String Then
+                Dim b = w.Controls.OfType(Of Button)().FirstOrDefault(Function(c) c.Text = a)
+                If b IsNot Nothing Then answered.Add(Shown(w)) : b.PerformClick() : Return True
+            ElseIf TypeOf a Is Action AndAlso w IsNot main AndAlso w Is Form.ActiveForm Then
+                DirectCast(a, Action)() : Return True
+            End If
+        Next
+        Return False
+    End Function
+
+    Private Shared Function IsBox(w As Form) As Boolean
+        Return w.GetType().Name = "MessageBoxForm"
+    End Function
+
+    Private Shared Function Shown(w As Form) As String
+        Dim text = w.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Return w.Text & If(text Is Nothing, "", ": " & CStr(text.GetValue(w)))
+    End Function
+
+    ''' <summary>Closes the calculator as its window's close box does, and waits for the end.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Not thread.IsAlive Then Return
+        Try
+            main.Invoke(Sub() main.Close())
+        Catch ex As ObjectDisposedException
+        Catch ex As InvalidOperationException
+        End Try
+        thread.Join(Patience)
+    End Sub
+End Class
