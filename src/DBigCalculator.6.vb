@@ -118,7 +118,7 @@ Partial Public Class DBigCalculator
         lbX.Tag = "Err."
         Return ResC
     End Function
-    Private Sub lbInverse_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lbInverse_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbInverse.TextChanged
         ' The label always shows the checkbox state, whatever text was assigned to it.
         If cbInverse.Checked Then
             lbInverse.Text = "ON"
@@ -127,7 +127,7 @@ Partial Public Class DBigCalculator
         End If
     End Sub
 
-    Private Sub lbAngle_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lbAngle_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbAngle.TextChanged
         ' Any text other than Degree or Gradian is turned into Radian.
         If lbAngle.Text <> "Degree" And lbAngle.Text <> "Gradian" Then lbAngle.Text = "Radian"
     End Sub

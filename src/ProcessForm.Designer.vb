@@ -77,6 +77,7 @@ Partial Class ProcessForm
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.lvProcess.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.cHeader1, Me.cHeader2, Me.cHeader3, Me.cHeader4})
+        Me.lvProcess.ContextMenuStrip = Me.ContextMenuStrip1
         Me.lvProcess.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 13.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lvProcess.Location = New System.Drawing.Point(12, 43)
         Me.lvProcess.MaximumSize = New System.Drawing.Size(1168, 677)

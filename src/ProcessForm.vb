@@ -1,7 +1,7 @@
 Public Class ProcessForm
 
     '「戻る」ボタンにて Formを終了
-    Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
+    Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click, 表示の大きな電卓へ戻るToolStripMenuItem.Click
 
         Me.Close()
 

@@ -55,7 +55,7 @@ Public Class DBCColor
     End Sub
 
     Private Sub btnReturn_Click(sender As Object, e As EventArgs) Handles btnReturn.Click
-        Me.Hide()
+        Me.Close()
     End Sub
 
     ''' <summary>
