@@ -337,6 +337,9 @@ Partial Public Class DBigCalculator
                             ' This runs before tbNum is overwritten with DMS text, so the restore
                             ' branch has a value in Xn(i) to return to.
                             If Xn(i).x = 1 Or lbIR.Text = "Input" Then Xn(i) = NumBox()
+                            ' A False tag lets tbNum_TextChanged pass this text without regrouping
+                            ' its digits as a number.
+                            tbNum.Tag = False
                             tbNum.Text = tgtstr
                             lbIR.Text = lbIR.Text & " [DMS]"
                         End If
