@@ -51,7 +51,7 @@ Module BaseFunc
                 ' The clamp keeps 10^x2 finite. Anything with e ≥ 10 is above the 1,000,000 limit
                 ' that Factorial_RF enforces.
                 If Math.Abs(x2) > 10 Then x2 = Math.Sign(x2) * 10
-                x2 = xx.m(0) * 10 ^ x2 * xx.s
+                x2 = (xx.m(0) + xx.m(1) / c10e10) * 10 ^ x2 * xx.s
                 zz = Factorial_RF(x2, xx.n)
             Case "Abs" : zz = Abs_RF(xx)
             Case "Fix" : zz = Fix_RF(xx)
