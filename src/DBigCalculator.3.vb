@@ -530,9 +530,10 @@ Partial Public Class DBigCalculator
 
         '挿入、削除、バックスペースは
         If e.Control = True Then
-            If e.KeyCode = Keys.Delete Then Call cmbMemoClear_Click(Nothing, Nothing) : Return
-            If e.KeyCode = Keys.P Then Call cmbMemoPlus_Click(Nothing, Nothing) : Return
-            If e.KeyCode = Keys.R Then Call cmbMemoReCall_Click(Nothing, Nothing) : Return
+            ' Handled, so that tbNum_KeyUp does not run the same memory key a second time.
+            If e.KeyCode = Keys.Delete Then Call cmbMemoClear_Click(Nothing, Nothing) : e.Handled = True : Return
+            If e.KeyCode = Keys.P Then Call cmbMemoPlus_Click(Nothing, Nothing) : e.Handled = True : Return
+            If e.KeyCode = Keys.R Then Call cmbMemoReCall_Click(Nothing, Nothing) : e.Handled = True : Return
             If e.KeyCode = Keys.G Then Call 電卓の形と色クリック() : Return
             If e.KeyCode = Keys.D Then Call 計算の基本クリック() : Return
             If e.KeyCode = Keys.H Then Call ヘルプクリック() : Return
