@@ -1818,7 +1818,7 @@ Module BaseFunc
 
                 If a.s < 0 Then
                     MsgBox("負の値の累乗計算は整数値のべき数のみを取り扱います。")
-                    PowerX_RF.x = -1
+                    PowerX_RF.x = -1 : Return PowerX_RF
                 End If
 
                 'Estimate the exponent of the result.
