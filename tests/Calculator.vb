@@ -9,13 +9,15 @@ Imports System.Threading
 ''' While an action waits in a modal window, each answer acts there in turn: a String clicks that
 ''' button of the open message box, an Action runs once a dialog of the program is active.
 ''' </summary>
-Friend NotInheritable Class Calculator
+Public NotInheritable Class Calculator
     Implements IDisposable
 
-    Private Const Patience As Integer = 30000
+    Private Const Patience As Integer = 15000
     Private ReadOnly thread As Thread
     Private ReadOnly loaded As New ManualResetEventSlim
     Private main As DBigCalculator
+    Private seen As Form
+    Private failed As Exception
 
     ''' <summary>The calculator's default instance; read it only inside an action.</summary>
     Public Shared ReadOnly Property F As DBigCalculator
@@ -28,6 +30,46 @@ Friend NotInheritable Class Calculator
     Public Shared Function Dialog(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().Single()
     End Function
+
+    ''' <summary>Clicks the buttons in turn; call it inside an action.</summary>
+    Public Shared Sub Click(ParamArray buttons() As Button)
+        For Each b In buttons
+            b.PerformClick()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Presses keys as Windows delivers them with KeyPreview on: KeyDown, KeyPress (for a character)
+    ''' and KeyUp reach the form's handlers first, then the focused box's unless handled. A
+    ''' character is given as text, a key (with its modifiers) as Keys. Call it inside an action.
+    ''' </summary>
+    Public Shared Sub Press(ParamArray strokes() As Object)
+        For Each stroke In strokes
+            If TypeOf stroke Is Keys Then
+                Deliver(New KeyEventArgs(CType(stroke, Keys)), Nothing)
+            Else
+                For Each ch As Char In CStr(stroke)
+                    ' A sign's own key code (an OEM key) is in none of the form's key tables.
+                    Dim code = If(Char.IsLetterOrDigit(ch), CType(AscW(Char.ToUpper(ch)), Keys), Keys.Oem8)
+                    Deliver(New KeyEventArgs(code Or If(Char.IsUpper(ch), Keys.Shift, Keys.None)), ch)
+                Next
+            End If
+        Next
+    End Sub
+
+    Private Shared Sub Deliver(e As KeyEventArgs, ch As Char?)
+        Dim box As Control = If(F.tbNum.Focused, F.tbNum, If(F.tbFormula.Focused, CType(F.tbFormula, Control), Nothing))
+        Raise("OnKeyDown", e, box)
+        If ch.HasValue Then Raise("OnKeyPress", New KeyPressEventArgs(ch.Value), box)
+        Raise("OnKeyUp", New KeyEventArgs(e.KeyData), box)
+    End Sub
+
+    Private Shared Sub Raise(name As String, e As EventArgs, box As Control)
+        Dim handler = GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance)
+        handler.Invoke(F, {e})
+        Dim handled = If(TypeOf e Is KeyEventArgs, DirectCast(e, KeyEventArgs).Handled, DirectCast(e, KeyPressEventArgs).Handled)
+        If box IsNot Nothing AndAlso Not handled Then handler.Invoke(box, {e})
+    End Sub
 
     ''' <summary>A first start: the settings are forgotten and the notice is accepted.</summary>
     Public Shared Function FirstStart() As Calculator
@@ -88,6 +130,7 @@ Friend NotInheritable Class Calculator
             Throw New TimeoutException("still waiting in: " & open)
         End If
         main.EndInvoke(done)
+        If failed IsNot Nothing Then Throw failed
         Return Said
     End Function
 
@@ -107,8 +150,9 @@ Friend NotInheritable Class Calculator
             Do
                 Dim acted = OnUi(Function() Act(a, answered))
                 If acted Then Exit Do
+                If done IsNot Nothing AndAlso done.IsCompleted Then main.EndInvoke(done)
                 If Date.Now > limit OrElse (done IsNot Nothing AndAlso done.IsCompleted) Then
-                    Throw New InvalidOperationException("nothing to answer with " & a.ToString() & " after " & String.Join(" | ", answered) & " in " & OnUi(Function() String.Join(" / ", Application.OpenForms.Cast(Of Form).Select(Function(w) w.GetType().Name & " " & Shown(w)))))
+                    Throw New InvalidOperationException("nothing to answer with " & a.ToString() & " after " & String.Join(" | ", answered) & " in " & OnUi(Function() String.Join(" / ", Application.OpenForms.Cast(Of Form).Select(Function(w) w.GetType().Name & " " & " " & Shown(w)))))
                 End If
                 Thread.Sleep(20)
             Loop
@@ -123,8 +167,18 @@ Friend NotInheritable Class Calculator
             If IsBox(w) And TypeOf a Is String Then
                 Dim b = w.Controls.OfType(Of Button)().FirstOrDefault(Function(c) c.Text = a)
                 If b IsNot Nothing Then answered.Add(Shown(w)) : b.PerformClick() : Return True
-            ElseIf TypeOf a Is Action AndAlso w IsNot main AndAlso w Is Form.ActiveForm Then
-                DirectCast(a, Action)() : Return True
+            ElseIf TypeOf a Is [Delegate] AndAlso w IsNot main AndAlso w Is Form.ActiveForm Then
+                ' The form's Activated comes once it is active, so a new one waits one more round.
+                If w IsNot seen Then seen = w : Return False
+                ' Posted, so that what it shows runs its own loop outside this call.
+                w.BeginInvoke(Sub()
+                                  Try
+                                      DirectCast(a, [Delegate]).DynamicInvoke()
+                                  Catch ex As Reflection.TargetInvocationException
+                                      failed = ex.InnerException
+                                  End Try
+                              End Sub)
+                Return True
             End If
         Next
         Return False
@@ -148,5 +202,41 @@ Friend NotInheritable Class Calculator
         Catch ex As InvalidOperationException
         End Try
         thread.Join(Patience)
+    End Sub
+End Class
+
+''' <summary>
+''' One started calculator shared by a class of rule tests, whose arithmetic reads its digits
+''' settings (Nsize, Ksize1) from the loaded form.
+''' </summary>
+Public NotInheritable Class Started
+    Implements IDisposable
+
+    Public ReadOnly C As Calculator = Calculator.FirstStart()
+
+    ''' <summary>
+    ''' Runs Functs(name, a, b) on the program's thread, answering its message boxes; gives the
+    ''' result as SjToMj_X2C shows it, or "error" when Functs returns -1.
+    ''' </summary>
+    Public Function Fn(name As String, a As String, Optional b As String = "1", Optional answers() As Object = Nothing) As String
+        Dim shown As String = Nothing
+        C.Run(Sub()
+                  Dim z As New XGFloat(Calculator.F.Nsize)
+                  shown = If(Functs(name, MjToSj_C2X(a), MjToSj_C2X(b), z) = -1, "error", SjToMj_X2C(z))
+              End Sub, If(answers, New Object() {}))
+        Return shown
+    End Function
+
+    ''' <summary>Sign, exponent and every kept word of Functs(name, a, b).</summary>
+    Public Function Words(name As String, a As String, Optional b As String = "1") As String
+        Return C.Get(Function()
+                         Dim z As New XGFloat(Calculator.F.Nsize)
+                         Functs(name, MjToSj_C2X(a), MjToSj_C2X(b), z)
+                         Return z.s & " e" & z.e & " " & String.Join(" ", z.m.Take(z.n + 4).Select(Function(w) w.ToString("0000000000")))
+                     End Function)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        C.Dispose()
     End Sub
 End Class
