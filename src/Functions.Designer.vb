@@ -225,7 +225,6 @@ Partial Class Functions
         '
         Me.cmbCancel.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.cmbCancel.BackColor = System.Drawing.SystemColors.Control
-        Me.cmbCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.cmbCancel.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 14.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.cmbCancel.ForeColor = System.Drawing.SystemColors.ControlText
         Me.cmbCancel.Location = New System.Drawing.Point(449, 24)
