@@ -31,7 +31,7 @@ Public Class BaseFuncTests
                                  Dim third As New XGFloat(F.Nsize), z As New XGFloat(F.Nsize)
                                  Functs("/", MjToSj_C2X("1"), MjToSj_C2X("3"), third)
                                  Functs("*", third, MjToSj_C2X("3"), z)
-                                 Return z.s & " e" & z.e & " " & String.Join(" ", z.m.Take(z.n + 4).Select(Function(w) w.ToString("0000000000")))
+                                 Return Started.Kept(z)
                              End Function))
         Assert.Equal("0.0", S.Fn("*", "0", "7"))
     End Sub

@@ -123,12 +123,10 @@ Public NotInheritable Class Calculator
 
     ''' <summary>Runs act on the program's thread and answers what it shows; returns Said.</summary>
     Public Function Run(act As Action, ParamArray answers() As Object) As List(Of String)
+        failed = Nothing
         Dim done = main.BeginInvoke(act)
         Said = Answer(done, answers)
-        If Not done.AsyncWaitHandle.WaitOne(Patience) Then
-            Dim open = OnUi(Function() String.Join(" / ", Application.OpenForms.Cast(Of Form).Select(Function(w) Shown(w))))
-            Throw New TimeoutException("still waiting in: " & open)
-        End If
+        If Not done.AsyncWaitHandle.WaitOne(Patience) Then Throw New TimeoutException("still waiting in: " & Windows())
         main.EndInvoke(done)
         If failed IsNot Nothing Then Throw failed
         Return Said
@@ -152,7 +150,7 @@ Public NotInheritable Class Calculator
                 If acted Then Exit Do
                 If done IsNot Nothing AndAlso done.IsCompleted Then main.EndInvoke(done)
                 If Date.Now > limit OrElse (done IsNot Nothing AndAlso done.IsCompleted) Then
-                    Throw New InvalidOperationException("nothing to answer with " & a.ToString() & " after " & String.Join(" | ", answered) & " in " & OnUi(Function() String.Join(" / ", Application.OpenForms.Cast(Of Form).Select(Function(w) w.GetType().Name & " " & " " & Shown(w)))))
+                    Throw New InvalidOperationException("nothing to answer with " & a.ToString() & " after " & String.Join(" | ", answered) & " in " & Windows())
                 End If
                 Thread.Sleep(20)
             Loop
@@ -182,6 +180,11 @@ Public NotInheritable Class Calculator
             End If
         Next
         Return False
+    End Function
+
+    ' The open windows, for a failure's message.
+    Private Function Windows() As String
+        Return OnUi(Function() String.Join(" / ", Application.OpenForms.Cast(Of Form).Select(Function(w) Shown(w))))
     End Function
 
     Private Shared Function IsBox(w As Form) As Boolean
@@ -232,8 +235,13 @@ Public NotInheritable Class Started
         Return C.Get(Function()
                          Dim z As New XGFloat(Calculator.F.Nsize)
                          Functs(name, MjToSj_C2X(a), MjToSj_C2X(b), z)
-                         Return z.s & " e" & z.e & " " & String.Join(" ", z.m.Take(z.n + 4).Select(Function(w) w.ToString("0000000000")))
+                         Return Kept(z)
                      End Function)
+    End Function
+
+    ''' <summary>Sign, exponent and every kept word of z.</summary>
+    Public Shared Function Kept(z As XGFloat) As String
+        Return z.s & " e" & z.e & " " & String.Join(" ", z.m.Take(z.n + 4).Select(Function(w) w.ToString("0000000000")))
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
