@@ -479,8 +479,8 @@ Partial Public Class DBigCalculator
 
     Private Sub cbInverse_CheckedChanged(sender As Object, e As EventArgs) Handles cbInverse.CheckedChanged
 #Disable Warning BC42016
-        ' The label is flipped rather than read from Checked, so it stays right only if both start
-        ' in agreement.
+        ' The label is flipped here; lbInverse_TextChanged then sets it from Checked, so the two
+        ' always agree.
         If lbInverse.Text = "OFF" Then
             lbInverse.Text = "ON"
         Else
