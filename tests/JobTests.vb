@@ -176,12 +176,12 @@ Public Class JobTests
                                              F.lbAngle.Text = "Grad"
                                              Return F.lbAngle.Text
                                          End Function))
-            Assert.Equal("ON OFF ON", c.Get(Function()
-                                                F.cbInverse.Checked = True
-                                                Dim shown = F.lbInverse.Text
-                                                F.lbInverse.Text = "OFF"
-                                                Return shown & " OFF " & F.lbInverse.Text
-                                            End Function).Replace("OFF OFF", "OFF"))
+            Assert.Equal("ON ON", c.Get(Function()
+                                            F.cbInverse.Checked = True
+                                            Dim shown = F.lbInverse.Text
+                                            F.lbInverse.Text = "OFF"
+                                            Return shown & " " & F.lbInverse.Text
+                                        End Function))
         End Using
     End Sub
 
