@@ -120,7 +120,7 @@ Module FormulaExe
 						check = Mid(FmArrange, j - 3, 3)
 						If check = "Z07" Then
 							j = j - 3
-							FmArrange = Replace(FmArrange, check, "", j, 1)
+							FmArrange = Left(FmArrange, j - 1) & Replace(FmArrange, check, "", j, 1)
 						ElseIf check = "Z08" Then
 							'負号は後の数字にくっつける。
 							j = j - 3

@@ -83,6 +83,7 @@ Public Class FormulaExeTests
         Assert.Equal("2. ", Exec("8/2*1/2"))
         Assert.Equal("4. ", Exec("-2^2"))
         Assert.Equal("20. ", Exec("(2+3)*4"))
+        Assert.Equal("6. ", Exec("2*(+3)"))
         Assert.Equal("5. ", Exec("Abs(1-6)"))
     End Sub
 End Class
