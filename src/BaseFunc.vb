@@ -1029,7 +1029,7 @@ Module BaseFunc
         'Find the cosine value of xx (radians). The angle is reduced by multiples of pi
         'and the series of Cos_RFSub or Sin_RFSub is applied.
 
-        Dim KeepD As Double, Ksn As Short, x As XGFloat
+        Dim KeepD As Double, Ksn As Double, x As XGFloat
         Dim c As New XGFloat(xx.n), p As New XGFloat(xx.n), flag1 As Short : Cos_RF = New XGFloat(xx.n)
 
         '  Check the orthography.
@@ -1094,7 +1094,7 @@ Module BaseFunc
     Private Function Sin_RF(ByRef xx As XGFloat) As XGFloat
         'Find the sine of an angular measure in radians.
 
-        Dim KeepD As Double, Ksn As Short, x As XGFloat
+        Dim KeepD As Double, Ksn As Double, x As XGFloat
         Dim c As XGFloat, p As New XGFloat(xx.n), flag1 As Short : Sin_RF = New XGFloat(xx.n)
 
         'Check the orthography.
@@ -1256,7 +1256,8 @@ Module BaseFunc
 
     ''' <summary>
     ''' Reduces by whole multiples of pi, the period of tan, and then uses tan = √(1 − cos²)/cos.
-    ''' The square root is never negative, so the result's sign comes from the cosine.
+    ''' The square root is never negative, so the result's sign comes from the cosine, times the
+    ''' sign of xx as tan is odd.
     ''' </summary>
     Private Function Tan_RF(ByRef xx As XGFloat) As XGFloat
         'Find the tangent value.
@@ -1280,7 +1281,7 @@ Module BaseFunc
             p = Pai_RF(x.n) : Tan_RF = Div_RF(x, p) : Tan_RF = Fix_RF(Tan_RF)
             Tan_RF = Multipl_RF(Tan_RF, p) : x = Subtract_RF(x, Tan_RF) : Arrange_RF(x)
         End If
-        Tan_RF = Cos_RF(x) : Tan_RF = Tan_RFSub(Tan_RF)  'Calculate from the cosine value
+        Tan_RF = Cos_RF(x) : Tan_RF = Tan_RFSub(Tan_RF) : Tan_RF.s *= xx.s 'Calculate from the cosine value
         Return Tan_RF
 
     End Function

@@ -75,10 +75,11 @@ Public Class BaseFuncTests
         S.C.Run(Sub() F.DegreeToolStripMenuItem.PerformClick())
         Assert.Equal({"0.5000000000", "0.5000000000", "1.000000000", "30.00000000", "60.00000000", "45.00000000"},
                      {S.Fn("Sin", "30"), S.Fn("Cos", "60"), S.Fn("Tan", "45"), S.Fn("Sin-1", "0.5"), S.Fn("Cos-1", "0.5"), S.Fn("Tan-1", "1")})
-        Assert.Equal("-0.5000000000", S.Fn("Sin", "210"))
+        Assert.Equal({"-0.5000000000", "-1.000000000"}, {S.Fn("Sin", "210"), S.Fn("Tan", "-45")})
         Assert.Equal("error", S.Fn("Cos-1", "2", answers:={"OK"}))
         S.C.Run(Sub() F.RadianToolStripMenuItem.PerformClick())
         Assert.Equal("0.8414709848", S.Fn("Sin", "1"))
+        Assert.Equal({"-7.145189521E-02", "0.9974440469"}, {S.Fn("Sin", "200000"), S.Fn("Cos", "200000")})
         S.C.Run(Sub() F.GradianToolStripMenuItem.PerformClick())
         Assert.Equal("1.000000000", S.Fn("Sin", "100"))
         S.C.Run(Sub() F.DegreeToolStripMenuItem.PerformClick())
