@@ -385,6 +385,7 @@ Partial Public Class DBigCalculator
                                 i = i - 1
                                 tgtstr = Strings.Left(tgtstr, i)
                             Loop
+                            If Len(tgtstr) < k Then Exit Sub 'Zero has no exponent form; nothing is done.
                             ' Rebuilds the digits as one leading digit, a point and the rest, with
                             ' exponent j-k. "123.45" becomes "12345" with j=3, giving "1.2345e2".
                             ' "0.05" becomes "5" with j=-1, giving "5.e-2".
@@ -408,13 +409,13 @@ Partial Public Class DBigCalculator
                             ' that.
                             If (pwa + vNum <= (Ksize1 + 1)) And ((j - pwa) - vNum <= (Ksize1 + 1)) Then
                                 If vNum <= 0 Then
-                                    j = -vNum - pwa
+                                    j = -vNum - pwa + k - 1
                                     If j >= 0 Then
                                         ' For "5.e-2", digits "5" give pwa=1 and vNum=-2, so one
                                         ' zero follows "0.": "0.05".
                                         tgtstr = Strings.Left(tgtstr, k - 1) & "0." & New String("0"c, j) & Mid(tgtstr, k)
                                     Else
-                                        tgtstr = Strings.Left(tgtstr, -j) & "." & Mid(tgtstr, -j + 1) 'zzzyyy.xxx
+                                        tgtstr = Strings.Left(tgtstr, pwa + vNum) & "." & Mid(tgtstr, pwa + vNum + 1) 'zzzyyy.xxx
                                     End If
                                 Else '0 < vNum
                                     j = vNum - j + pwa

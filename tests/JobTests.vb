@@ -154,6 +154,14 @@ Public Class JobTests
             Assert.Equal("X00 Input [1.251 e+1] [ X00]", Screen(c))
             c.Run(Sub() Press(Keys.F6))
             Assert.Equal("X00 Input [12.51 ] [ X00]", Screen(c))
+            c.Run(Sub() Click(F.cmbClear, F.cmbPoint, F.cmbNum0, F.cmbNum5, F.cmbPlusMinus))
+            c.Run(Sub() Press(Keys.F6))
+            Assert.Equal("-5. e-2", c.Get(Function() F.tbNum.Text))
+            c.Run(Sub() Press(Keys.F6))
+            Assert.Equal("-0.05 ", c.Get(Function() F.tbNum.Text))
+            c.Run(Sub() Click(F.cmbClear, F.cmbNum0))
+            c.Run(Sub() Press(Keys.F6))
+            Assert.Equal("0 ", c.Get(Function() F.tbNum.Text))
         End Using
     End Sub
 
