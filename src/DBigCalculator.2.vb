@@ -429,8 +429,8 @@ Partial Public Class DBigCalculator
         ' gives "300".
         TypeC &= Strings.Right("00" + CStr(Scl), 3)
         ' The type is written only when it changed, but Save always runs so a newly accepted drive
-        ' value is kept.
-        If TypeC <> BgBgCType Then My.Settings.Type = TypeC    'Preservation
+        ' value is kept. BCColor is still Nothing when Load closed the form before reading the type.
+        If TypeC <> BgBgCType And BCColor IsNot Nothing Then My.Settings.Type = TypeC    'Preservation
         My.Settings.Save()
         'save
         Dispose()
@@ -616,7 +616,7 @@ Partial Public Class DBigCalculator
     Private Sub 計算履歴PToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 計算履歴ToolStripMenuItem.Click
         Dim Frm As New ProcessForm
         'Call up form
-        If NlbP = 0 Then Exit Sub
+        If NlbP = 0 Then Frm.Dispose() : Exit Sub
         ' In sequential mode, when not waiting for input and Xn(nx).x is 0, the current entry nx
         ' is added to the history before the form opens.
         If lbMode.Text = "逐次計算" And lbIR.Text <> "Input" And Xn(nx).x = 0 Then

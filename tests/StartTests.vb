@@ -14,13 +14,15 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Sub J1_FirstStart_NoClosesTheCalculator()
+    Sub J1_FirstStart_NoClosesTheCalculator_AndKeepsTheStoredType()
         Forget()
+        My.MySettings.Default.Type = "K30R085"
+        My.MySettings.Default.Save()
         Using c As New Calculator("No")
             Assert.True(c.Ended)
         End Using
         My.MySettings.Default.Reload()
-        Assert.Equal("", My.MySettings.Default.Drive)
+        Assert.Equal({"", "K30R085"}, {My.MySettings.Default.Drive, My.MySettings.Default.Type})
     End Sub
 
     <Fact>
