@@ -182,7 +182,7 @@ Partial Public Class DBigCalculator
             If FormulaExe.FmPickUp(Fo) = 2 Then
                 '  X0 - 1 * 2 + 3
                 '  X0 - 1 * 2 + X1
-                tbFormula.Text = VB.Replace(tbFormula.Text, Fo, lbX.Text)
+                tbFormula.Text = VB.Left(tbFormula.Text, Len(tbFormula.Text) - Len(Fo)) & lbX.Text
             Else
                 '  X0 - 1 * 2 + X1 /
                 '  X0 - 1 * 2 + X1 X2 
@@ -485,7 +485,7 @@ XnOKA:
             Cm = VB.Split(tbFormula.Text, " ")(Fp) 'last number
             If FormulaExe.FmPickUp(Cm) = 2 Then
                 'last number is 2 equal
-                tbFormula.Text = VB.Replace(tbFormula.Text, " " & Cm, "") 'last number is drop
+                tbFormula.Text = VB.Left(tbFormula.Text, Len(tbFormula.Text) - Len(Cm) - 1) 'last number is drop
             End If
         End If
         tbFormula.Text = tbFormula.Text & " " & lbX.Text

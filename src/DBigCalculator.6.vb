@@ -166,7 +166,7 @@ Partial Public Class DBigCalculator
             If HB = 0 Then
                 MeHeight = "H=0"
                 If Strings.Right(Me.Text, 15) <> "(Keyboard Type)" Then
-                    Me.Height = 500 * FormRate + 40
+                    Me.Height = 510 * FormRate + 30
                 Else
                     Me.Height = 225 * FormRate + 60
                 End If
