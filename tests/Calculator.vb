@@ -77,13 +77,14 @@ Public NotInheritable Class Calculator
         Return New Calculator("Yes")
     End Function
 
-    ''' <summary>Sets the saved settings back to their defaults, as for a new user.</summary>
+    ''' <summary>Removes the saved settings, as for a new user.</summary>
     Public Shared Sub Forget()
-        ' Mono's Reset leaves values that an earlier process saved, so each one is set back here.
-        For Each p As Configuration.SettingsProperty In My.MySettings.Default.Properties
-            My.MySettings.Default(p.Name) = p.DefaultValue
+        ' Mono keeps them in <local data>/<company>/<assembly>_<evidence>/user.config.
+        Dim data = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
+        For Each d In IO.Directory.GetDirectories(data).SelectMany(Function(company) IO.Directory.GetDirectories(company, GetType(Calculator).Assembly.GetName().Name & "_*"))
+            IO.Directory.Delete(d, True)
         Next
-        My.MySettings.Default.Save()
+        My.MySettings.Default.Reload()
     End Sub
 
     ''' <summary>

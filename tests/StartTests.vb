@@ -28,6 +28,12 @@ Public Class StartTests
     <Fact>
     Sub J1_LaterStartSkipsTheNoticeAndRestoresTheSavedType()
         Using c = FirstStart()
+        End Using
+        My.MySettings.Default.Reload()
+        Using c As New Calculator()
+            Assert.Equal("表示の大きな電卓_VB.NET 10", c.Get(Function() F.Text & " " & F.lbDigits.Text))
+        End Using
+        Using c = FirstStart()
             c.Run(Sub() F.数式計算ToolStripMenuItem.PerformClick(), "Yes")
             c.Run(Sub() F.有効８桁ToolStripMenuItem.PerformClick())
             c.Run(Sub() F.GradianToolStripMenuItem.PerformClick())
