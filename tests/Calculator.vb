@@ -135,10 +135,6 @@ Public NotInheritable Class Calculator
 
     ''' <summary>Reads a value on the program's thread.</summary>
     Public Function [Get](Of T)(read As Func(Of T)) As T
-        Return OnUi(read)
-    End Function
-
-    Private Function OnUi(Of T)(read As Func(Of T)) As T
         Return DirectCast(main.Invoke(read), T)
     End Function
 
@@ -147,7 +143,7 @@ Public NotInheritable Class Calculator
         For Each a In answers
             Dim limit = Date.Now.AddMilliseconds(Patience)
             Do
-                Dim acted = OnUi(Function() Act(a, answered))
+                Dim acted = [Get](Function() Act(a, answered))
                 If acted Then Exit Do
                 If done IsNot Nothing AndAlso done.IsCompleted Then main.EndInvoke(done)
                 If Date.Now > limit OrElse (done IsNot Nothing AndAlso done.IsCompleted) Then
@@ -185,7 +181,7 @@ Public NotInheritable Class Calculator
 
     ' The open windows, for a failure's message.
     Private Function Windows() As String
-        Return OnUi(Function() String.Join(" / ", Application.OpenForms.Cast(Of Form).Select(Function(w) Shown(w))))
+        Return [Get](Function() String.Join(" / ", Application.OpenForms.Cast(Of Form).Select(Function(w) Shown(w))))
     End Function
 
     Private Shared Function IsBox(w As Form) As Boolean
