@@ -26,14 +26,14 @@ Partial Public Class DBigCalculator
             st = "0."
         Else
             st = Trim$(Str$(a.m(0)))
-            xle = CShort(Len(st))
+            xle = Len(st)
             st = st & Trim$(Strings.Right("0000000000" & Trim$(Str$(a.m(1))), 10) & Strings.Right("0000000000" & Trim$(Str$(a.m(2))), 10))
             ' The digit count of the first chunk places the point. With e from -9 to 0 and at
             ' least one digit left before the point, no exponent is used: m(0)=123, e=-1 gives
             ' "12.3". Otherwise one digit stays before the point and the exponent takes the rest:
             ' m(0)=123, e=2 gives "1.23" and "e+4".
             If xe <= 0 And xe > -10 And xle + xe > 0 Then
-                xle = CShort(xle + xe)
+                xle = xle + xe
                 xe = 0
             Else
                 xe = xe + xle - 1
@@ -47,7 +47,7 @@ Partial Public Class DBigCalculator
             Loop
         End If
 
-        xle = CShort(Len(st))
+        xle = Len(st)
         ' The 15-character limit counts the sign and the point. The exponent is kept apart in es
         ' and is never cut.
         If xle > 15 Then st = Strings.Left(st, 15)
@@ -178,7 +178,7 @@ Partial Public Class DBigCalculator
 
             If InStr(1, xe, "表示できません") <> 0 Then Return
             '最終一文字どけるだけの事であるが桁の整合は取らない
-            Dim xlen As Short = CShort(Len(xe))
+            Dim xlen As Short = Len(xe)
             If xlen = 0 Then Return
 
             tbNum.Text = Strings.Left(xe, xlen - 1)
@@ -187,7 +187,7 @@ Partial Public Class DBigCalculator
             ' Trailing spaces are dropped before the last character, so "X01 " loses its space and
             ' the "1" in one press.
             Dim xe As String = RTrim$(tbFormula.Text)
-            Dim xlen As Short = CShort(Len(xe))
+            Dim xlen As Short = Len(xe)
             If xlen = 0 Then Return
 
             tbFormula.Text = Strings.Left(xe, xlen - 1)
@@ -397,7 +397,7 @@ Partial Public Class DBigCalculator
         lbIR.Text = " Recalled Memo."
         tbNum.Text = SjToMj_X2C(MemoAE(0))
         ' In step mode lbX shows "数値", and Val of that gives 0, so the recall goes into Xn(0).
-        n = CShort(Val(Strings.Right(lbX.Text, 2)))
+        n = Val(Strings.Right(lbX.Text, 2))
         Xn(n) = MemoAE(0)
         XnSt(n) = XnStSet(lbIR.Text)
     End Sub
@@ -411,7 +411,7 @@ Partial Public Class DBigCalculator
                 Call MsgBoxBC(" 度分秒表示のときはメモリ加算できません。", 0 + 0, "メモリへの加算")
                 Return
             End If
-            n = CShort(Val(Strings.Right(lbX.Text, 2)))
+            n = Val(Strings.Right(lbX.Text, 2))
             ' An x of 0 means Xn holds a value that is used as is. Otherwise the text in the box
             ' is parsed.
             If Xn(n).x = 0 Then

@@ -67,7 +67,7 @@ Module FormulaExe
 			mods = InStr(i + 3, FmArrange, "Z")
 			If mods = 0 Then mods = Len(FmArrange) + 1
 			Dim mojiretu As String = Mid(FmArrange, i + 3, mods - i - 3)
-			Dim xnn As Integer = CInt(Val(mojiretu))
+			Dim xnn As Integer = Val(mojiretu)
 			If xnn = 0 Then
 				If mojiretu = "" Then
 					'023 X         → X00と変換
@@ -170,7 +170,7 @@ Module FormulaExe
 		Do
 			i = InStr(1, FmArrange, "Z")
 			If Not i = 0 Then
-				pscode = CInt(Val(Mid(FmArrange, i + 1, 2)))
+				pscode = Val(Mid(FmArrange, i + 1, 2))
 				FmArrange = Replace(FmArrange, "Z" & Right("0" & pscode, 2), WorkA.Mj(pscode), 1, -1)
 			End If
 		Loop While Not i = 0
@@ -251,7 +251,7 @@ Found:
 		FmCheck = 0
 
 		'演算子の判別。必要なら数字なども判別する。
-		ss = CShort(UBound(Split(FormulaC, " ")))  'UBound()は要素番号の最大数を返す。
+		ss = UBound(Split(FormulaC, " "))  'UBound()は要素番号の最大数を返す。
 		If ss <= 0 Then
 			MsgBox("数式に何も入っていません。", MsgBoxStyle.OkOnly, "数式チェック")
 			FmCheck = 2
@@ -402,7 +402,7 @@ Found:
 				Exit Function
 			End If
 		Next
-		Kend = CShort(KK)
+		Kend = KK
 		For s = 0 To Kend
 			Formulas(s) = ""
 		Next
@@ -412,11 +412,11 @@ Found:
 			' at the space before "(", so " ( ... )" is cut and replaced by " Znn" with nn = s.
 			' Example: " Y01 * ( Y02 + Y03 )" becomes " Y01 * Z00" with Formulas(0) = " Y02 +
 			' Y03".
-			KK = CShort(InStrRev(FormulaC, "(") - 1) ' 最後の左括弧を検索
+			KK = InStrRev(FormulaC, "(") - 1 ' 最後の左括弧を検索
 			If KK < 0 Then
 				Exit For
 			End If
-			ss = CShort(InStr(KK, FormulaC, ")")) '同じく)を
+			ss = InStr(KK, FormulaC, ")") '同じく)を
 			Formulas(s) = Mid(FormulaC, KK, ss - KK + 1)
 			FormulaC = Replace(FormulaC, Formulas(s), " Z" & Right("0" & CStr(s), 2))
 			Formulas(s) = Mid(Formulas(s), 3, ss - KK - 3)  '()の消去
@@ -478,7 +478,7 @@ Found:
 			End If
 		End While
 
-		E = CShort(UBound(Split(FormulaD, " ")))  'UBound()は要素番号の最大数を返す。
+		E = UBound(Split(FormulaD, " "))  'UBound()は要素番号の最大数を返す。
 
 		For i = 0 To E
 			PickmodeO(i) = Split(FormulaD, " ")(i)
@@ -697,7 +697,7 @@ Found:
 
 		'[ StartCode ] 
 		FmDmdm = 0
-		E = CShort(UBound(Split(FormulaE, " "))) 'UBound()は要素番号の最大数を返す。
+		E = UBound(Split(FormulaE, " ")) 'UBound()は要素番号の最大数を返す。
 
 		If E <= 0 Then
 			MsgBox("対象の括弧内に計算要素が何も入っていません。", MsgBoxStyle.OkOnly, "*,/,Mod の計算")
@@ -769,7 +769,7 @@ Found:
 
 		'[ StartCode ] 
 		FmDas = 0
-		E = CShort(UBound(Split(FormulaF, " "))) 'UBound()は要素番号の最大数を返す。
+		E = UBound(Split(FormulaF, " ")) 'UBound()は要素番号の最大数を返す。
 
 		If E <= 0 Then
 			MsgBox("対象の括弧内に計算要素が何も入っていません。", MsgBoxStyle.OkOnly, "+,- の計算")
@@ -836,7 +836,7 @@ Found:
 			End If
 			FmMark = Left(FmOo, 1)
 			If FmMark = "X" Or FmMark = "Y" Then
-				p = CShort(Val(Right(FmOo, 2)))
+				p = Val(Right(FmOo, 2))
 				If FmMark = "X" Then
 					Zn(nz) = Xn(p)
 				Else
@@ -873,7 +873,7 @@ Found:
 		If I >= 65 And I <= 69 Then
 			XYZ = MemoAE(I - 65)
 		Else
-			I = CInt(Val(Right(StF, 2)))
+			I = Val(Right(StF, 2))
 			CC = Left(StF, 1)
 			If CC = "X" Then
 				XYZ = Xn(I)

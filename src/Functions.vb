@@ -120,27 +120,27 @@ Friend Class Functions
                 ' Anchors are set to Top|Left while resizing, so that setting Me.Width and
                 ' Me.Height does not move the bottom-anchored buttons. They are restored once the
                 ' size is final.
-                .Anchor = CType(AnchorStyles.Top + AnchorStyles.Left, AnchorStyles)       '11/09
+                .Anchor = AnchorStyles.Top + AnchorStyles.Left                            '11/09
                 If .Name <> "MenuStrip1" Then                                            '11/09
                     .Font = New System.Drawing.Font(Me.Controls(n).Font.FontFamily, CtlFontSize(n) * Scl, Me.Controls(n).Font.Style)
-                    .Height = CType(CtlHeight(n) * Scl, Integer)                         '11/09
-                    .Width = CType(CtlWidth(n) * Scl, Integer)                            '11/09
-                    .Left = CType(CtlLeft(n) * Scl, Integer)                             '11/09
+                    .Height = CtlHeight(n) * Scl                                         '11/09
+                    .Width = CtlWidth(n) * Scl                                            '11/09
+                    .Left = CtlLeft(n) * Scl                                             '11/09
                     ' The top 30 pixels stay fixed and only the offset below them scales. For
                     ' example, cbInverse at Top 202 with factor 1.5 gives 30 + 172 * 1.5 = 288.
-                    .Top = CType(30 + (CtlTop(n) - 30) * Scl, Integer)                   '11/09
+                    .Top = 30 + (CtlTop(n) - 30) * Scl                                   '11/09
                 End If
             End With          'まず、表示の大きさを決定する                              '11/09
         Next n
 
         ' The form edge follows the scaled lbMaker right edge, plus a margin that grows with the
         ' square root of the factor. At 1.5 that is about 43 pixels.
-        Me.Width = CType(lbMaker.Left + lbMaker.Width + 35 * Math.Sqrt(Scl), Integer)     '11/09
+        Me.Width = lbMaker.Left + lbMaker.Width + 35 * Math.Sqrt(Scl)                     '11/09
         Me.Height = 30 + lbMaker.Top + lbMaker.Height + 10                                '11/09
 
         '　オブジェクト毎にアンカープロパティーを処理してまとまった動きになるようにしてから刀などに応じてサイズも変わるようにしている
         For n = 0 To (Me.Controls.Count - 1)                                             '11/09
-            Me.Controls(n).Anchor = CType(CtlAnchor(n), AnchorStyles)                    '11/09
+            Me.Controls(n).Anchor = CtlAnchor(n)                                         '11/09
         Next n '                                                                         '11/09
     End Sub
 
