@@ -430,28 +430,26 @@ Partial Public Class DBigCalculator
             End If
             Return
         End If
-        ' This local nx hides the field of the same name, so the search leaves the current
-        ' variable untouched.
-        Dim nx As Short, nz As String
+        Dim pos As Short, NewX As String
         ' A variable is taken only if it is unset (x = 1) and not named in the formula. "X05" and
         ' "X5" both count as variable 5.
         For n = 0 To 99
             If Xn(n).x = 1 Then
-                nx = 1
+                pos = 1
                 Do
-                    ' InStr returns 0 when no further X exists, which makes nx 1 and ends the
+                    ' InStr returns 0 when no further X exists, which makes pos 1 and ends the
                     ' scan.
-                    nx = InStr(nx, tbFormula.Text, "X") + 1S
-                    If nx <> 1 Then
-                        If IsNumeric(Mid(tbFormula.Text, nx, 2)) Then
-                            If n = CDbl(Mid(tbFormula.Text, nx, 2)) Then Continue For
+                    pos = InStr(pos, tbFormula.Text, "X") + 1S
+                    If pos <> 1 Then
+                        If IsNumeric(Mid(tbFormula.Text, pos, 2)) Then
+                            If n = CDbl(Mid(tbFormula.Text, pos, 2)) Then Continue For
                         ElseIf n < 10 Then
-                            If IsNumeric(Mid(tbFormula.Text, nx, 1)) Then
-                                If n = CDbl(Mid(tbFormula.Text, nx, 1)) Then Continue For
+                            If IsNumeric(Mid(tbFormula.Text, pos, 1)) Then
+                                If n = CDbl(Mid(tbFormula.Text, pos, 1)) Then Continue For
                             End If
                         End If
                     End If
-                Loop Until nx <= 1
+                Loop Until pos <= 1
                 Exit For
             Else
                 Continue For
@@ -460,11 +458,11 @@ Partial Public Class DBigCalculator
         ' If every variable from 0 to 99 is taken, the loop leaves n at 100.
         If n > 99 Then
             Call MsgBoxBC("Ｘ変数は00～99使用済みです、Xのみを記入します。", 0 + 0, "未使用Ｘ変数の記入")
-            nz = " X"
+            NewX = " X"
         Else
-            nz = " X" & Strings.Right("0" & CStr(n), 2)
+            NewX = " X" & Strings.Right("0" & CStr(n), 2)
         End If
-        tbFormula.Text = tbFormula.Text & nz
+        tbFormula.Text = tbFormula.Text & NewX
         tbFormula.Focus()
         tbFormula.SelectionStart = Len(tbFormula.Text)
     End Sub

@@ -197,7 +197,7 @@ Partial Public Class DBigCalculator
             C.Anchor = AnchorStyles.Top Or AnchorStyles.Left
             If C.Name <> "MenuStrip1" Then
                 C.Font = New Font(Me.Controls(CI).Font.FontFamily, ControlsFontSize(CI) * FormRate, Me.Controls(CI).Font.Style)
-                C.Height = ControlsHeght(CI) * FormRate
+                C.Height = ControlsHeight(CI) * FormRate
                 C.Width = ControlsWidth(CI) * FormRate
                 C.Left = ControlsLeft(CI) * FormRate
                 ' The top 30 pixels for the menu are not scaled. For example, a top of 130 at

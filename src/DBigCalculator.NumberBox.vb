@@ -26,18 +26,18 @@ Partial Public Class DBigCalculator
         End If
     End Sub
     Private Sub tbFormula_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbFormula.KeyPress
-        Dim lCBnum, Ksize As Short
-        Ksize = Asc(e.KeyChar)
+        Dim lCBnum, code As Short
+        code = Asc(e.KeyChar)
         If lbMode.Text = "数式計算" And lbIR.Text = "数式の入力中" Then
             If Not (cmbBack.Tag = "fEdit") Then
-                If Ksize >= 33 And Ksize <= 122 Then
-                    If Ksize >= 97 Then ' a-z key
-                        Ksize = Ksize - 32
+                If code >= 33 And code <= 122 Then
+                    If code >= 97 Then ' a-z key
+                        code = code - 32
                     End If
                     ' Lower-case letters were shifted to upper case above, so 'a' (97) and 'A'
                     ' (65) reach the same button. A negative entry means the character has no
                     ' button.
-                    lCBnum = CharCToCBtn(Ksize)
+                    lCBnum = CharCToCBtn(code)
                     If lCBnum >= 0 Then
                         Call CBtnCls(lCBnum).m_CmdBtn_Click(Nothing, Nothing)
                     End If
@@ -348,7 +348,7 @@ Partial Public Class DBigCalculator
             End If
         End If
     End Sub
-    Private Sub cmbFE_Click(ByVal sender As System.Object, ByVal ee As System.EventArgs) Handles cmbFE.Click 'FEボタン
+    Private Sub cmbFE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbFE.Click 'FEボタン
         Dim i, j, k, pwa As Short
         Dim vNum As Long
         Dim tgtstr, xstr, ch As String

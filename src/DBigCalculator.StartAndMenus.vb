@@ -54,7 +54,7 @@ Partial Public Class DBigCalculator
         ' needs at least Controls.Count entries.
         For J = 0 To Me.Controls.Count - 1
             ControlsFontSize(J) = Controls(J).Font.Size '2010/4/25 Edition Integer→Single
-            ControlsHeght(J) = Controls(J).Height
+            ControlsHeight(J) = Controls(J).Height
             ControlsWidth(J) = Controls(J).Width
             ControlsLeft(J) = Controls(J).Left
             ControlsTop(J) = Controls(J).Top
@@ -444,11 +444,11 @@ Partial Public Class DBigCalculator
     ''' applied to the form height afterwards.
     ''' </summary>
     Private Sub 普通の電卓ToolStripMenuItem_Click1(sender As Object, e As EventArgs) Handles 普通の電卓ToolStripMenuItem.Click
-        Dim J As Short
-        J = tbFormula.Height
+        Dim FormulaHeight As Short
+        FormulaHeight = tbFormula.Height
         GeneralType()    'Change from Keyboard-only type
         ChangeBCSize()
-        Me.Height += J - tbFormula.Height
+        Me.Height += FormulaHeight - tbFormula.Height
     End Sub
 
     Private Sub キーボード専用ToolStripMenuItem_Click1(sender As Object, e As EventArgs) Handles キーボード専用ToolStripMenuItem.Click
@@ -507,12 +507,12 @@ Partial Public Class DBigCalculator
     End Sub
 
     Private Sub 逐次計算ToolStripMenuItem_Click1(sender As Object, e As EventArgs) Handles 逐次計算ToolStripMenuItem.Click
-        Dim HJ As Short
+        Dim Reply As Short
         If lbMode.Text = "逐次計算" Then
-            HJ = MsgBoxBC("ただいま、逐次計算実行中です。", MsgBoxStyle.OkOnly, "計算モードの変更")
+            MsgBoxBC("ただいま、逐次計算実行中です。", MsgBoxStyle.OkOnly, "計算モードの変更")
             Exit Sub
         End If
-        HJ = MsgBoxBC( _
+        Reply = MsgBoxBC( _
             "計算モードを逐次計算モードに切り替えます。" & vbCr & _
                   "一般的な電卓と同様に、演算子や関数が入力される毎に計算をします。" & vbCr & _
                   "関数計算は数値入力が先行し関数指定は後からとなります。" & vbCr & _
@@ -520,16 +520,16 @@ Partial Public Class DBigCalculator
                   "計算結果にも変数名が付けられ、その内容を示す数式も表示されます。" & vbCr & _
                   "また、現在の数式は数式欄へ表示されるので確認ができます。", _
             MsgBoxStyle.YesNo, "計算モードの変更")
-        If HJ = MsgBoxResult.No Then Exit Sub
+        If Reply = MsgBoxResult.No Then Exit Sub
         逐次計算セット()
     End Sub
     Private Sub 逐次計算セット()
         'Setting  of Set up Direct calculation mode
-        Dim HJ As Single
+        Dim FormRate As Single
         ' The button font is 22 points times the scale. For example Scl 150 gives 33 points.
-        HJ = Scl / 100
+        FormRate = Scl / 100
         cmbEqual.Text = "＝"
-        cmbEqual.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 22 * HJ, System.Drawing.FontStyle.Bold)
+        cmbEqual.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 22 * FormRate, System.Drawing.FontStyle.Bold)
         cmbMemoClear.Text = "MC"
         cmbMemoReCall.Text = "MR"
         cmbMemoPlus.Text = "M+"
@@ -543,12 +543,12 @@ Partial Public Class DBigCalculator
     End Sub
 
     Private Sub 数式計算ToolStripMenuItem_Click1(sender As Object, e As EventArgs) Handles 数式計算ToolStripMenuItem.Click
-        Dim HJ As Short
+        Dim Reply As Short
         If lbMode.Text = "数式計算" Then
-            HJ = MsgBoxBC("ただいま、数式計算実行中です。", MsgBoxStyle.OkOnly, "計算モードの変更")
+            MsgBoxBC("ただいま、数式計算実行中です。", MsgBoxStyle.OkOnly, "計算モードの変更")
             Exit Sub
         End If
-        HJ = MsgBoxBC( _
+        Reply = MsgBoxBC( _
             "計算モードを数式計算モードに切り替えます。" & vbCr & _
                 "数式欄に数式を記入後 Execボタンをクリックします。" & vbCr & _
                 "Xと２桁の数字で表示した変数が数式内にあれば入力要求があります。" & vbCr & _
@@ -557,15 +557,15 @@ Partial Public Class DBigCalculator
                 "全ての変数を入力し終われば計算が実行され結果が表示されます。" & vbCr & _
                 "なお、メモリ内の数値を用いる場合は、あらかじめ保存しておきます。", _
             MsgBoxStyle.YesNo, "計算モードの変更")
-        If HJ = MsgBoxResult.No Then Exit Sub
+        If Reply = MsgBoxResult.No Then Exit Sub
         数式計算セット()
     End Sub
     Private Sub 数式計算セット()
         'Setting  of Set up Formula calculation mode
-        Dim HJ As Single
-        HJ = Scl / 100
+        Dim FormRate As Single
+        FormRate = Scl / 100
         cmbEqual.Text = "Exec"
-        cmbEqual.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 22 * HJ, System.Drawing.FontStyle.Bold)
+        cmbEqual.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 22 * FormRate, System.Drawing.FontStyle.Bold)
         FormulatingSet()
         ' The formula box is in the tab order only in formula mode.
         tbFormula.TabStop = True

@@ -18,7 +18,7 @@ Partial Public Class DBigCalculator
     ''' all of them. Keep their bounds equal.
     ''' </summary>
     Public ControlsFontSize As Single() = New Single(65) {}
-    Public ControlsHeght As Single() = New Single(65) {}
+    Public ControlsHeight As Single() = New Single(65) {}
     Public ControlsWidth As Single() = New Single(65) {}
     Public ControlsLeft As Single() = New Single(65) {}
     Public ControlsTop As Single() = New Single(65) {}

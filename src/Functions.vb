@@ -100,7 +100,7 @@ Friend Class Functions
         CBtnCls(19).m_Act = "cep"                       '左括弧　　　 <ep>はexe.parenthesisの短縮形'11/09
         CBtnCls(20).m_Act = "cea"                       '右括弧　　　 <ea>はexe.angleの短縮形　　 '11/09
 
-        Dim Scl As Single                                                                '11/09
+        Dim FormRate As Single                                                           '11/09
         '「動的」に改定する。　　<ラベルのレイアウト不備>     <ssからラベル改定> 11/09
         For n = 0 To (Me.Controls.Count - 1)                                             '11/09
             ' The designer values are saved before any scaling. The scaling loop reads only these
@@ -114,7 +114,7 @@ Friend Class Functions
         Next n '                                                                         '11/09
 
         ' A percentage becomes a factor, e.g. 150 gives 1.5. A 100x50 button then becomes 150x75.
-        Scl = DBigCalculator.Scl / 100                                                   '11/09
+        FormRate = DBigCalculator.Scl / 100                                              '11/09
         For n = 0 To (Me.Controls.Count - 1)                                             '11/09
             With Me.Controls(n)                                                          '11/09
                 ' Anchors are set to Top|Left while resizing, so that setting Me.Width and
@@ -122,20 +122,20 @@ Friend Class Functions
                 ' size is final.
                 .Anchor = AnchorStyles.Top + AnchorStyles.Left                            '11/09
                 If .Name <> "MenuStrip1" Then                                            '11/09
-                    .Font = New System.Drawing.Font(Me.Controls(n).Font.FontFamily, CtlFontSize(n) * Scl, Me.Controls(n).Font.Style)
-                    .Height = CtlHeight(n) * Scl                                         '11/09
-                    .Width = CtlWidth(n) * Scl                                            '11/09
-                    .Left = CtlLeft(n) * Scl                                             '11/09
+                    .Font = New System.Drawing.Font(Me.Controls(n).Font.FontFamily, CtlFontSize(n) * FormRate, Me.Controls(n).Font.Style)
+                    .Height = CtlHeight(n) * FormRate                                    '11/09
+                    .Width = CtlWidth(n) * FormRate                                       '11/09
+                    .Left = CtlLeft(n) * FormRate                                        '11/09
                     ' The top 30 pixels stay fixed and only the offset below them scales. For
                     ' example, cbInverse at Top 202 with factor 1.5 gives 30 + 172 * 1.5 = 288.
-                    .Top = 30 + (CtlTop(n) - 30) * Scl                                   '11/09
+                    .Top = 30 + (CtlTop(n) - 30) * FormRate                              '11/09
                 End If
             End With          'まず、表示の大きさを決定する                              '11/09
         Next n
 
         ' The form edge follows the scaled lbMaker right edge, plus a margin that grows with the
         ' square root of the factor. At 1.5 that is about 43 pixels.
-        Me.Width = lbMaker.Left + lbMaker.Width + 35 * Math.Sqrt(Scl)                     '11/09
+        Me.Width = lbMaker.Left + lbMaker.Width + 35 * Math.Sqrt(FormRate)                '11/09
         Me.Height = 30 + lbMaker.Top + lbMaker.Height + 10                                '11/09
 
         '　オブジェクト毎にアンカープロパティーを処理してまとまった動きになるようにしてから刀などに応じてサイズも変わるようにしている
