@@ -7,7 +7,7 @@ Module CommonRoutine
 
     Sub VersionInfo()   'バージョン情報表示
         MsgBox("表示の大きな電卓_VB.NET : V1.02" + ControlChars.Lf + ControlChars.Lf +
-               "Copyright 2023 DrateRia", 0, "バージョン情報")
+               "Copyright 2023 DrateRia", MsgBoxStyle.OkOnly, "バージョン情報")
     End Sub
 
     '数式の先頭の「=」を取り除く

@@ -145,10 +145,10 @@ Partial Public Class DBigCalculator
         If Strings.Right(cmbBack.Tag, 4) = "Edit" Then Return
 
         If tbFormula.SelectionLength <> 0 And lbIR.Text = "数式の入力中" Then
-            ' A reply of 2 abandons the clear.
-            If MsgBoxBC("CEボタン（Delキー）は入力値全体を消去します。" & Chr(10) &
-                        "部分的に消去する場合は入力エディトモードに入ってから行って下さい。" & Chr(10) &
-                        "入力値全体を消去していいですか。", 1 + 0, "入力値の消去") = 2 Then
+            ' Cancel abandons the clear.
+            If MsgBoxBC("CEボタン（Delキー）は入力値全体を消去します。" & vbLf &
+                        "部分的に消去する場合は入力エディトモードに入ってから行って下さい。" & vbLf &
+                        "入力値全体を消去していいですか。", MsgBoxStyle.OkCancel, "入力値の消去") = MsgBoxResult.Cancel Then
                 Return
             End If
         End If
@@ -408,7 +408,7 @@ Partial Public Class DBigCalculator
         Dim n As Short
         If lbIR.Text <> "数式の入力中" Then
             If (InStr(1, tbNum.Text, "ﾟ") <> 0) Then
-                Call MsgBoxBC(" 度分秒表示のときはメモリ加算できません。", 0 + 0, "メモリへの加算")
+                Call MsgBoxBC(" 度分秒表示のときはメモリ加算できません。", MsgBoxStyle.OkOnly, "メモリへの加算")
                 Return
             End If
             n = Val(Strings.Right(lbX.Text, 2))
@@ -457,7 +457,7 @@ Partial Public Class DBigCalculator
         Next
         ' If every variable from 0 to 99 is taken, the loop leaves n at 100.
         If n > 99 Then
-            Call MsgBoxBC("Ｘ変数は00～99使用済みです、Xのみを記入します。", 0 + 0, "未使用Ｘ変数の記入")
+            Call MsgBoxBC("Ｘ変数は00～99使用済みです、Xのみを記入します。", MsgBoxStyle.OkOnly, "未使用Ｘ変数の記入")
             NewX = " X"
         Else
             NewX = " X" & Strings.Right("0" & CStr(n), 2)

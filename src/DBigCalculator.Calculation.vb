@@ -387,7 +387,7 @@ ERR_PN1:
             For Fa = 0 To 100
                 If Xn(Fa).x = 1 Then GoTo 変数セット
             Next Fa
-            Call MsgBoxBC("変数の数が制限を越えています(<100)。", 0, "数式モードの変数入力中")
+            Call MsgBoxBC("変数の数が制限を越えています(<100)。", MsgBoxStyle.OkOnly, "数式モードの変数入力中")
             Exit Sub
 変数セット:
             nx = Fa
@@ -435,7 +435,7 @@ Exit_S:
             nxmax = nxmax + 1
             ' At most 99 numbers are stored; the hundredth is not.
             If nxmax >= 100 Then
-                Call MsgBoxBC("数式内の変数の数が制限を越えました（<100）。", 0, "数式モードの変数入力準備")
+                Call MsgBoxBC("数式内の変数の数が制限を越えました（<100）。", MsgBoxStyle.OkOnly, "数式モードの変数入力準備")
                 Exit Sub
             End If
             nxs(nxmax) = It2
@@ -557,7 +557,7 @@ XnOKA:
                         If lbIR.Text = "Input" Then
                             Fo = VB.Left(Fo, 4)
                         Else
-                            Call MsgBoxBC("計算結果が表示範囲外です。", 0, "数値欄表示")
+                            Call MsgBoxBC("計算結果が表示範囲外です。", MsgBoxStyle.OkOnly, "数値欄表示")
                         End If
                     End If
                 End If
@@ -566,7 +566,7 @@ XnOKA:
                 ' The mantissa may exceed Ksize1 by three characters before the warning, and the
                 ' text is kept either way.
                 If Fp > Ksize1 + 3 Then
-                    Call MsgBoxBC("入力数値が表示桁数を越えています。", 0, "数値欄表示")
+                    Call MsgBoxBC("入力数値が表示桁数を越えています。", MsgBoxStyle.OkOnly, "数値欄表示")
                 End If 'e seach and seisuu part
                 Fa = VB.InStr(1, Ba, ".")
                 If Fa = 0 Then Fa = Fp + 1 'Not Point to point maxsize
@@ -632,7 +632,7 @@ XnOKA:
                 ' Right-click makes the box editable only while a number is typed.
                 tbNum.ReadOnly = False
             Else
-                Call MsgBoxBC("「Input」時以外では右クリック無効です。", 0, "数値欄操作")
+                Call MsgBoxBC("「Input」時以外では右クリック無効です。", MsgBoxStyle.OkOnly, "数値欄操作")
             End If
         End If
     End Sub
@@ -642,7 +642,7 @@ XnOKA:
             If lbIR.Text = "数式の入力中" Then
                 tbFormula.ReadOnly = False
             Else
-                Call MsgBoxBC("「数式の入力中」以外では右クリック無効です。", 0, "数式欄操作")
+                Call MsgBoxBC("「数式の入力中」以外では右クリック無効です。", MsgBoxStyle.OkOnly, "数式欄操作")
             End If
         End If
     End Sub

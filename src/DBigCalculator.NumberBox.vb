@@ -62,10 +62,10 @@ Partial Public Class DBigCalculator
                             i = MsgBoxBC("数式欄のエディトモードへ移行します。" & vbLf & _
                             "キー入力のみ有効です。" & vbLf & _
                             "また、電卓ボタンショートカット機能は利用できません。" & vbLf & _
-                            "このモードから抜け出るには、再度Shift+Ctrl+Enterキーを押します。", 4, "数式欄エディトモード")
-                            ' Edit mode is entered only when the dialog returns 6. Any other
+                            "このモードから抜け出るには、再度Shift+Ctrl+Enterキーを押します。", MsgBoxStyle.YesNo, "数式欄エディトモード")
+                            ' Edit mode is entered only when the dialog returns Yes. Any other
                             ' answer leaves the tag and colour unchanged.
-                            If i = 6 Then
+                            If i = MsgBoxResult.Yes Then
                                 cmbBack.Tag = "fEdit"
                                 tbFormula.BackColor = Color.FromArgb(176, 248, 248)
                                 tbNum.Focus() : tbFormula.Focus()
@@ -114,7 +114,7 @@ Partial Public Class DBigCalculator
         End If
         ia = Functs("Pai", Xnum, Xnum, Xnum)
         If ia = -1 Then
-            MsgBoxBC("πの計算が正常に行われませんでした。", 0, "πの計算") : Exit Sub
+            MsgBoxBC("πの計算が正常に行われませんでした。", MsgBoxStyle.OkOnly, "πの計算") : Exit Sub
         Else
             ix = Val(Strings.Right(lbX.Text, 2))
             Xn(ix) = Xnum : XnSt(ix) = "Pai" : tbNum.Text = SjToMj_X2C(Xnum)
@@ -125,11 +125,11 @@ Partial Public Class DBigCalculator
         ' Every branch leaves alone text containing "正常値でない".
         If InStr(1, tbNum.Text, "正常値でない") = 0 Then '<====
             If InStr(1, tbNum.Text, "ﾟ") <> 0 Then
-                MsgBoxBC("度分秒表示の符号逆転はできません", 0, "符号逆転") : Exit Sub
+                MsgBoxBC("度分秒表示の符号逆転はできません", MsgBoxStyle.OkOnly, "符号逆転") : Exit Sub
             End If
             If Strings.Right(lbIR.Text, 17) = ": Recalled Memo.X" Then
                 MsgBoxBC("呼び出したX付変数は符号を逆転して入力できません。" & vbLf & _
-                         "いったん、メモリへ入れ、それを呼び出して符号を逆転して下さい。", 0, "符号逆転") : Exit Sub
+                         "いったん、メモリへ入れ、それを呼び出して符号を逆転して下さい。", MsgBoxStyle.OkOnly, "符号逆転") : Exit Sub
             End If
             isStr = InStr(1, tbNum.Text, "e")
             If lbMode.Text = "逐次計算" Then
@@ -216,7 +216,7 @@ Partial Public Class DBigCalculator
                     If InStr(1, tbNum.Text, "ﾟ") = 0 Then
                         If Strings.Right(lbIR.Text, 17) = ": Recalled Memo.X" Then
                             MsgBoxBC("呼び出したX付変数は逆数をとって入力できません。" & vbLf & _
-                                     "いったん、メモリへ入れ、それを呼び出して逆数をとって下さい。", 0, "逆数") : Exit Sub
+                                     "いったん、メモリへ入れ、それを呼び出して逆数をとって下さい。", MsgBoxStyle.OkOnly, "逆数") : Exit Sub
                         Else
                             tgtNum = MjToSj_C2X(tbNum.Text)
                             ix = Val(Strings.Right(lbX.Text, 2))
@@ -227,7 +227,7 @@ Partial Public Class DBigCalculator
                             End If
                             ' s = 0 marks zero, so the division below is never reached for it.
                             If tgtNum.s = 0 Then
-                                MsgBoxBC("ゼロの逆数はとれません。", 0, "逆数の計算") : Exit Sub
+                                MsgBoxBC("ゼロの逆数はとれません。", MsgBoxStyle.OkOnly, "逆数の計算") : Exit Sub
                             Else
                                 If lbMode.Text = "逐次計算" Then
                                     ' Xnum is set to 1 at the divisor's precision n before
@@ -235,7 +235,7 @@ Partial Public Class DBigCalculator
                                     Xnum.ReSet(tgtNum.n, 1, 0, 1.0#)
                                     i = Functs("/", Xnum, tgtNum, Xnum) 'Xnum=1/tgtNum
                                     If i = -1 Then
-                                        MsgBoxBC("逆数の計算が正常に行われませんでした。", 0, "逆数の計算") : Exit Sub
+                                        MsgBoxBC("逆数の計算が正常に行われませんでした。", MsgBoxStyle.OkOnly, "逆数の計算") : Exit Sub
                                     End If
                                     If Not Strings.Left(lbIR.Text, 5) = "Input" Then '0; << NEW INPUT ON X_i OR FIRST INPUT >>
                                         If Xn(ix).x = 1 Then
@@ -259,7 +259,7 @@ Partial Public Class DBigCalculator
                                     Xnum.ReSet(tgtNum.n, 1, 0, 1.0#)
                                     i = Functs("/", Xnum, tgtNum, Xnum) 'Xnum=1/tgtNum
                                     If i = -1 Then
-                                        MsgBoxBC("逆数の計算が正常に行われませんでした。", 0, "逆数の計算") : Exit Sub
+                                        MsgBoxBC("逆数の計算が正常に行われませんでした。", MsgBoxStyle.OkOnly, "逆数の計算") : Exit Sub
                                     End If
                                     lbIR.Text = lbIR.Text & "(1/x)" '<---
                                     Xn(ix) = Xnum : XnSt(ix) = XnStSet(lbIR.Text) 'XnSt <----
@@ -270,7 +270,7 @@ Partial Public Class DBigCalculator
                             End If
                         End If
                     Else
-                        MsgBoxBC("度分秒表示のときは逆数をとれません", 0, "逆数")
+                        MsgBoxBC("度分秒表示のときは逆数をとれません", MsgBoxStyle.OkOnly, "逆数")
                     End If
                 End If
             End If
@@ -300,7 +300,7 @@ Partial Public Class DBigCalculator
                                 ' still holds "e", cmbFE refused it as out of range.
                                 Call cmbFE_Click(Nothing, Nothing) : tgtstr = tbNum.Text
                                 If Not InStr(1, tgtstr, "e") = 0 Then
-                                    MsgBoxBC("絶対値が範囲外のため度分秒への変換ができません", 0, "度分秒への変換") : Exit Sub
+                                    MsgBoxBC("絶対値が範囲外のため度分秒への変換ができません", MsgBoxStyle.OkOnly, "度分秒への変換") : Exit Sub
                                 End If
                             End If
                             com = InStr(1, tgtstr, ".")
