@@ -673,9 +673,7 @@ XnOKA:
         ' BCColorH = back
         'FColor
         '---------------------------------------set color
-        Dim BColor As Color
-        BColor = BCColorH
-        BackColor = BColor
+        BackColor = BCColorH
         FColorTag = FColor  'set Font Color
         lbX.ForeColor = FColor
         lbIR.ForeColor = FColor
