@@ -185,32 +185,32 @@ Partial Public Class DBigCalculator
         Mj(38) = " "        'BC number display space + BC mark display space         '31
 
 
-        'initialize NMJ
+        'initialize NMJ: the number of characters of each Mj
         For J = 0 To 38
             ' Every entry starts at 1, and only the indices listed below are overridden. Entries
             ' 36 to 38 keep 1.
             NMj(J) = 1
         Next
-        NMj(6) = 3    'Rail Roader Pai
-        NMj(11) = 3    'Rail Roader Mod
+        NMj(6) = 3    'Pai
+        NMj(11) = 3    'Mod
         NMj(13) = 2
         NMj(14) = 2
-        NMj(17) = 2    '16,17----- 4
+        NMj(17) = 2
         NMj(18) = 3
-        NMj(19) = 3    '18,19 -----Three factorial
-        NMj(20) = 3    '20,21,22 -----Three factorial
-        NMj(21) = 5    '23,24,25 -----Five factorial
+        NMj(19) = 3
+        NMj(20) = 3
+        NMj(21) = 5
         NMj(22) = 5
         NMj(23) = 5
-        NMj(24) = 4    '26,27,28 -----Four factorial
+        NMj(24) = 4
         NMj(25) = 4
         NMj(26) = 4
-        NMj(27) = 6    '29,30,31 -----Four factorial
+        NMj(27) = 6
         NMj(28) = 6
         NMj(29) = 6
-        NMj(30) = 2    '32,Four factorial
-        NMj(31) = 3    '33,Four factorial
-        NMj(32) = 2    '34,Four factorial
+        NMj(30) = 2
+        NMj(31) = 3
+        NMj(32) = 2
         NMj(33) = 3
         NMj(34) = 5
         NMj(35) = 3
