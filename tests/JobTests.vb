@@ -11,7 +11,7 @@ Public Class JobTests
     End Function
 
     <Fact>
-    Sub J2_StepCalculation_TimesBeforePlus_NamesAndDigitGroups()
+    Sub StepCalculation_TimesBeforePlus_NamesAndDigitGroups()
         Using c = FirstStart()
             c.Run(Sub() Click(F.cmbNum1, F.cmbNum2, F.cmbPlus, F.cmbNum3, F.cmbNum0, F.cmbEqual))
             Assert.Equal("X02 =  X00 + X01 [42. ] [ X02]", Screen(c))
@@ -24,7 +24,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J3_OneOperandKeys_AndZeroHasNoReciprocal()
+    Sub OneOperandKeys_AndZeroHasNoReciprocal()
         Using c = FirstStart()
             c.Run(Sub() Click(F.cmbNum2, F.cmbRoot))
             Assert.Equal("X01 =  √ X00 [1.414213562 ] [ X01]", Screen(c))
@@ -42,7 +42,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J4_FunctionsDialog_ArcAndAngleGoBack_CancelKeepsThem()
+    Sub FunctionsDialog_ArcAndAngleGoBack_CancelKeepsThem()
         Using c = FirstStart()
             c.Run(Sub() Click(F.cmbNum3, F.cmbNum0, F.cmbFunctions), Sub() Dialog(Of Functions).cmbSin.PerformClick())
             Assert.Equal("X01 =  Sin X00 [0.5 ] [ X01]", Screen(c))
@@ -71,7 +71,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J5_Brackets_ClosedByTheKeyOrByEquals()
+    Sub Brackets_ClosedByTheKeyOrByEquals()
         Using c = FirstStart()
             c.Run(Sub() Click(F.cmbNum2, F.cmbMultipl, F.cmbFunctions), Sub() Dialog(Of Functions).cmbLParenthesis.PerformClick())
             c.Run(Sub() Click(F.cmbNum3, F.cmbPlus, F.cmbNum4, F.cmbFunctions), Sub() Dialog(Of Functions).cmbRParenthesis.PerformClick())
@@ -85,7 +85,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J6_FormulaMode_ExecAsksForXnnAndNamesTheFault()
+    Sub FormulaMode_ExecAsksForXnnAndNamesTheFault()
         Using c = FirstStart()
             c.Run(Sub() Click(F.cmbNum7, F.cmbMemoPlus))
             c.Run(Sub() F.数式計算ToolStripMenuItem.PerformClick(), "Yes")
@@ -105,7 +105,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J7_Memory_InStepAndFormulaMode()
+    Sub Memory_InStepAndFormulaMode()
         Using c = FirstStart()
             c.Run(Sub() Click(F.cmbNum7, F.cmbMemoPlus, F.cmbClear, F.cmbNum5, F.cmbMemoPlus, F.cmbClear, F.cmbMemoReCall))
             Assert.Equal("X00  Recalled Memo. [12. ] [ X00] Color [A=255, R=192, G=255, B=192]", Screen(c) & c.Get(Function() " " & F.cmbMemoReCall.BackColor.ToString()))
@@ -120,7 +120,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J8_Editing_ClearEntryBackAndEditMode()
+    Sub Editing_ClearEntryBackAndEditMode()
         Using c = FirstStart()
             c.Run(Sub() Click(F.cmbNum1, F.cmbNum2, F.cmbNum3, F.cmbBack))
             Assert.Equal("X00 Input [12 ] [ X00]", Screen(c))
@@ -142,7 +142,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J9_DmsAndFixedExponent()
+    Sub DmsAndFixedExponent()
         Using c = FirstStart()
             c.Run(Sub() Click(F.cmbNum1, F.cmbNum2, F.cmbPoint, F.cmbNum5, F.cmbNum1, F.cmbDMS))
             Assert.Equal("X00 Input [DMS] [12ﾟ_ 30'_36.] [ X00]", Screen(c))
@@ -166,7 +166,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J10_DigitsAngleUnitAndInverseLabel()
+    Sub DigitsAngleUnitAndInverseLabel()
         Using c = FirstStart()
             c.Run(Sub() F.有効８桁ToolStripMenuItem.PerformClick())
             c.Run(Sub() Click(F.cmbNum1, F.cmbDiv, F.cmbNum3, F.cmbEqual))
@@ -194,7 +194,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J11_History_ListAndWaysBack()
+    Sub History_ListAndWaysBack()
         Using c = FirstStart()
             c.Run(Sub() F.計算履歴ToolStripMenuItem.PerformClick())
             Assert.Equal(0, c.Get(Function() Application.OpenForms.OfType(Of ProcessForm).Count(Function(w) w.Visible)))
@@ -217,7 +217,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J12_LayoutAndSize()
+    Sub LayoutAndSize()
         Using c = FirstStart()
             Dim look = Function() c.Get(Function() F.Text.EndsWith(" (Keyboard Type)") & " " & F.cmbNum1.Visible & " " & F.lbSize.Text & " " & F.Scl)
             c.Run(Sub() F.キーボード専用ToolStripMenuItem.PerformClick())
@@ -248,7 +248,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J13_Colours_FormAndDirectMenu()
+    Sub Colours_FormAndDirectMenu()
         Using c = FirstStart()
             c.Run(Sub() F.色指定フォームToolStripMenuItem.PerformClick(), Sub()
                                                                        Dialog(Of DBCColor).rbColorN.PerformClick()
@@ -264,7 +264,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J14_Keyboard()
+    Sub Keyboard()
         Using c = FirstStart()
             c.Run(Sub() Press("12+30="))
             Assert.Equal("X02 =  X00 + X01 [42. ] [ X02]", Screen(c))
@@ -298,7 +298,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub J15_VersionBox()
+    Sub VersionBox()
         Using c = FirstStart()
             c.Run(Sub() F.バージョン情報ToolStripMenuItem.PerformClick(), "OK")
             Assert.StartsWith("バージョン情報: ", c.Said.Single())

@@ -1,9 +1,9 @@
 Imports dBigCalculator_VBNET.Calculator
 
-''' <summary>J1 (start) and J16 (exit): the notice, the saved type string and the drive value.</summary>
+''' <summary>Start and exit: the notice, the saved type string and the drive value.</summary>
 Public Class StartTests
     <Fact>
-    Sub J1_FirstStartShowsTheNotice_YesOpensTheDefaultTypeAndStoresTheDrive()
+    Sub FirstStartShowsTheNotice_YesOpensTheDefaultTypeAndStoresTheDrive()
         Forget()
         Using c As New Calculator("Yes")
             Assert.Contains("ご了承", c.Said.Single())
@@ -14,7 +14,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Sub J1_FirstStart_NoClosesTheCalculator_AndKeepsTheStoredType()
+    Sub FirstStart_NoClosesTheCalculator_AndKeepsTheStoredType()
         Forget()
         My.MySettings.Default.Type = "K30R085"
         My.MySettings.Default.Save()
@@ -26,7 +26,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Sub J1_LaterStartSkipsTheNoticeAndRestoresTheSavedType()
+    Sub LaterStartSkipsTheNoticeAndRestoresTheSavedType()
         Using c = FirstStart()
         End Using
         My.MySettings.Default.Reload()
@@ -48,7 +48,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Sub J16_ExitSavesTheTypeStringAndTheAcceptedDrive()
+    Sub ExitSavesTheTypeStringAndTheAcceptedDrive()
         Using c = FirstStart()
             c.Run(Sub() F.キーボード専用ToolStripMenuItem.PerformClick())
             c.Run(Sub() F.青ToolStripMenuItem.PerformClick())
