@@ -235,13 +235,13 @@ Found:
 	Function FmCheck(ByVal FormulaC As String, ByRef Formulas() As String, ByRef Kend As Short) As Short
 		' ◇エラー文は最初に出る１つのみ.
 		Dim pickmode(300) As Short
-		Dim PickModeMinus1 As Short
+		Dim FmarkMode As Short
 		Dim i As Short
 		Dim KK As Short
 
-		Dim ss, s2, s As Short
-		Dim FmarkMinus1 As String  '
-		Dim LeftFmarkMinus1 As String  '
+		Dim ss, LeftFmarkMode, s As Short
+		Dim Fmark As String  '
+		Dim LeftFmark As String  '
 		Dim pickModef(300) As String
 
 		'[ StartCode ] 
@@ -267,30 +267,30 @@ Found:
 			pickModef(i) = Split(FormulaC, " ")(i)
 			pickmode(i) = FmPickUp(pickModef(i))
 		Next
-		FmarkMinus1 = pickModef(ss)
-		PickModeMinus1 = pickmode(ss)
+		Fmark = pickModef(ss)
+		FmarkMode = pickmode(ss)
 
 		'まず最後尾が演算子でないかどうか
-		If PickModeMinus1 = 8 Then
-			MsgBox("数式の最後尾に """ & FmarkMinus1 & """ は使えません。", MsgBoxStyle.OkOnly, "数式チェック")
+		If FmarkMode = 8 Then
+			MsgBox("数式の最後尾に """ & Fmark & """ は使えません。", MsgBoxStyle.OkOnly, "数式チェック")
 			FmCheck = -1
 			Exit Function
 		End If
-		If PickModeMinus1 = 3 Or PickModeMinus1 = 4 Or PickModeMinus1 = 5 Or PickModeMinus1 = 7 Or PickModeMinus1 = 12 Then
-			MsgBox("数式の最後尾の """ & FmarkMinus1 & """ の後ろには数値が必要です。", MsgBoxStyle.OkOnly, "数式チェック")
+		If FmarkMode = 3 Or FmarkMode = 4 Or FmarkMode = 5 Or FmarkMode = 7 Or FmarkMode = 12 Then
+			MsgBox("数式の最後尾の """ & Fmark & """ の後ろには数値が必要です。", MsgBoxStyle.OkOnly, "数式チェック")
 			FmCheck = -1
 			Exit Function
 		End If
 
-		FmarkMinus1 = pickModef(1)
-		PickModeMinus1 = pickmode(1)
-		If PickModeMinus1 = 9 Then
-			MsgBox("数式の先頭に """ & FmarkMinus1 & """ は使えません。", MsgBoxStyle.OkOnly, "数式チェック")
+		Fmark = pickModef(1)
+		FmarkMode = pickmode(1)
+		If FmarkMode = 9 Then
+			MsgBox("数式の先頭に """ & Fmark & """ は使えません。", MsgBoxStyle.OkOnly, "数式チェック")
 			FmCheck = -1
 			Exit Function
 		End If
-		If PickModeMinus1 = 3 Or PickModeMinus1 = 4 Or PickModeMinus1 = 5 Or PickModeMinus1 = 6 Or PickModeMinus1 = 13 Then
-			MsgBox("数式の先頭の """ & FmarkMinus1 & """ 前に数値が必要です。", MsgBoxStyle.OkOnly, "数式チェック")
+		If FmarkMode = 3 Or FmarkMode = 4 Or FmarkMode = 5 Or FmarkMode = 6 Or FmarkMode = 13 Then
+			MsgBox("数式の先頭の """ & Fmark & """ 前に数値が必要です。", MsgBoxStyle.OkOnly, "数式チェック")
 			FmCheck = -1
 			Exit Function
 		End If
@@ -302,9 +302,9 @@ Found:
 		If pickmode(1) = 8 Then KK = 1
 
 		For i = 2 To ss
-			FmarkMinus1 = pickModef(i)
-			If FmarkMinus1 = "(" Then KK = KK + 1
-			If FmarkMinus1 = ")" Then s = s + 1
+			Fmark = pickModef(i)
+			If Fmark = "(" Then KK = KK + 1
+			If Fmark = ")" Then s = s + 1
 			' More closing than opening brackets at any point, e.g. ") (", fails even when the
 			' totals match.
 			If KK < s Then
@@ -323,81 +323,81 @@ Found:
 			FmCheck = -1
 			Exit Function
 		End If
-		FmarkMinus1 = pickModef(1)
-		If Left(FmarkMinus1, 1) = "Y" Then FmarkMinus1 = "定数"
-		PickModeMinus1 = pickmode(1)
+		Fmark = pickModef(1)
+		If Left(Fmark, 1) = "Y" Then Fmark = "定数"
+		FmarkMode = pickmode(1)
 		For i = 2 To ss
-			LeftFmarkMinus1 = FmarkMinus1
-			s2 = PickModeMinus1
+			LeftFmark = Fmark
+			LeftFmarkMode = FmarkMode
 
-			FmarkMinus1 = pickModef(i)
-			If Left(FmarkMinus1, 1) = "Y" Then FmarkMinus1 = "定数"
-			PickModeMinus1 = pickmode(i)
+			Fmark = pickModef(i)
+			If Left(Fmark, 1) = "Y" Then Fmark = "定数"
+			FmarkMode = pickmode(i)
 
-			If LeftFmarkMinus1 = "(" And (PickModeMinus1 = 3 Or PickModeMinus1 = 4 Or PickModeMinus1 = 5 Or PickModeMinus1 = 6 Or PickModeMinus1 = 9 Or PickModeMinus1 = 13) Then ' "(")
-				MsgBox("左括弧の直後が" & FmarkMinus1 & "なので計算できません。", MsgBoxStyle.OkOnly, "数式チェック")
+			If LeftFmark = "(" And (FmarkMode = 3 Or FmarkMode = 4 Or FmarkMode = 5 Or FmarkMode = 6 Or FmarkMode = 9 Or FmarkMode = 13) Then ' "(")
+				MsgBox("左括弧の直後が" & Fmark & "なので計算できません。", MsgBoxStyle.OkOnly, "数式チェック")
 				FmCheck = -1
 				Exit Function
 			End If
 
-			If LeftFmarkMinus1 = ")" And FmarkMinus1 = "(" Then ' "(")
+			If LeftFmark = ")" And Fmark = "(" Then ' "(")
 				MsgBox("右括弧の後に左括弧が続いているのでは計算できません。", MsgBoxStyle.OkOnly, "数式チェック")
 				FmCheck = -1
 				Exit Function
 			End If
 
-			If LeftFmarkMinus1 = ")" And (PickModeMinus1 = 1 Or PickModeMinus1 = 2 Or PickModeMinus1 = 11) Then ' "(")
-				MsgBox("右括弧の後に演算子を介さずに数値が続いては( " & LeftFmarkMinus1 & " " & FmarkMinus1 & " )計算できません。", MsgBoxStyle.OkOnly, "数式チェック")
+			If LeftFmark = ")" And (FmarkMode = 1 Or FmarkMode = 2 Or FmarkMode = 11) Then ' "(")
+				MsgBox("右括弧の後に演算子を介さずに数値が続いては( " & LeftFmark & " " & Fmark & " )計算できません。", MsgBoxStyle.OkOnly, "数式チェック")
 				FmCheck = -1
 				Exit Function
 			End If
-			If LeftFmarkMinus1 = ")" And (PickModeMinus1 = 7 Or PickModeMinus1 = 12) Then
-				MsgBox("右括弧の直後に演算子を介さずにこの関数( " & FmarkMinus1 & " )は連続できません( " & LeftFmarkMinus1 & " " & FmarkMinus1 & " )。", MsgBoxStyle.OkOnly, "数式チェック")
+			If LeftFmark = ")" And (FmarkMode = 7 Or FmarkMode = 12) Then
+				MsgBox("右括弧の直後に演算子を介さずにこの関数( " & Fmark & " )は連続できません( " & LeftFmark & " " & Fmark & " )。", MsgBoxStyle.OkOnly, "数式チェック")
 				FmCheck = -1
 				Exit Function
 			End If
-			If FmarkMinus1 = "(" And (s2 = 1 Or s2 = 2 Or s2 = 11) Then ' "(")
-				MsgBox("数値の直後に左括弧がある( " & LeftFmarkMinus1 & " " & FmarkMinus1 & " )ので計算できません。", MsgBoxStyle.OkOnly, "数式チェック")
+			If Fmark = "(" And (LeftFmarkMode = 1 Or LeftFmarkMode = 2 Or LeftFmarkMode = 11) Then ' "(")
+				MsgBox("数値の直後に左括弧がある( " & LeftFmark & " " & Fmark & " )ので計算できません。", MsgBoxStyle.OkOnly, "数式チェック")
 				FmCheck = -1
 				Exit Function
 			End If
-			If (s2 = 1 Or s2 = 2 Or s2 = 11) And (PickModeMinus1 = 1 Or PickModeMinus1 = 2 Or PickModeMinus1 = 11) Then
-				MsgBox("数値が演算子を介さずに連続している( " & LeftFmarkMinus1 & " " & FmarkMinus1 & " )ので計算できません。", MsgBoxStyle.OkOnly, "数式チェック")
+			If (LeftFmarkMode = 1 Or LeftFmarkMode = 2 Or LeftFmarkMode = 11) And (FmarkMode = 1 Or FmarkMode = 2 Or FmarkMode = 11) Then
+				MsgBox("数値が演算子を介さずに連続している( " & LeftFmark & " " & Fmark & " )ので計算できません。", MsgBoxStyle.OkOnly, "数式チェック")
 				FmCheck = -1
 				Exit Function
 			End If
-			If (s2 = 3 Or s2 = 4 Or s2 = 5) And (PickModeMinus1 = 3 Or PickModeMinus1 = 4 Or PickModeMinus1 = 5) Then
-				MsgBox("演算子が連続している( " & LeftFmarkMinus1 & " " & FmarkMinus1 & " )ので計算できません。", MsgBoxStyle.OkOnly, "数式チェック")
+			If (LeftFmarkMode = 3 Or LeftFmarkMode = 4 Or LeftFmarkMode = 5) And (FmarkMode = 3 Or FmarkMode = 4 Or FmarkMode = 5) Then
+				MsgBox("演算子が連続している( " & LeftFmark & " " & Fmark & " )ので計算できません。", MsgBoxStyle.OkOnly, "数式チェック")
 				FmCheck = -1
 				Exit Function
 			End If
-			If (s2 = 3 Or s2 = 4 Or s2 = 5) And (PickModeMinus1 = 6 Or PickModeMinus1 = 13) Then
-				MsgBox("演算子の後に数値がなければこの関数( " & FmarkMinus1 & " )は連続できません( " & LeftFmarkMinus1 & " " & FmarkMinus1 & " )。", MsgBoxStyle.OkOnly, "数式チェック")
+			If (LeftFmarkMode = 3 Or LeftFmarkMode = 4 Or LeftFmarkMode = 5) And (FmarkMode = 6 Or FmarkMode = 13) Then
+				MsgBox("演算子の後に数値がなければこの関数( " & Fmark & " )は連続できません( " & LeftFmark & " " & Fmark & " )。", MsgBoxStyle.OkOnly, "数式チェック")
 				FmCheck = -1
 				Exit Function
 			End If
-			If (s2 = 6 Or s2 = 13) And (PickModeMinus1 = 1 Or PickModeMinus1 = 2 Or PickModeMinus1 = 11) Then
-				MsgBox("この関数( " & LeftFmarkMinus1 & " )の後ろに演算子がないと数値は連続できません( " & LeftFmarkMinus1 & " " & FmarkMinus1 & " )。", MsgBoxStyle.OkOnly, "数式チェック")
+			If (LeftFmarkMode = 6 Or LeftFmarkMode = 13) And (FmarkMode = 1 Or FmarkMode = 2 Or FmarkMode = 11) Then
+				MsgBox("この関数( " & LeftFmark & " )の後ろに演算子がないと数値は連続できません( " & LeftFmark & " " & Fmark & " )。", MsgBoxStyle.OkOnly, "数式チェック")
 				FmCheck = -1
 				Exit Function
 			End If
-			If (s2 = 7 Or s2 = 12) And (PickModeMinus1 = 3 Or PickModeMinus1 = 4 Or PickModeMinus1 = 5 Or PickModeMinus1 = 9) Then
-				MsgBox("この関数( " & LeftFmarkMinus1 & " )の後ろに数値が必要です( " & LeftFmarkMinus1 & " " & FmarkMinus1 & " )。", MsgBoxStyle.OkOnly, "数式チェック")
+			If (LeftFmarkMode = 7 Or LeftFmarkMode = 12) And (FmarkMode = 3 Or FmarkMode = 4 Or FmarkMode = 5 Or FmarkMode = 9) Then
+				MsgBox("この関数( " & LeftFmark & " )の後ろに数値が必要です( " & LeftFmark & " " & Fmark & " )。", MsgBoxStyle.OkOnly, "数式チェック")
 				FmCheck = -1
 				Exit Function
 			End If
-			If (s2 = 1 Or s2 = 2 Or s2 = 11) And (PickModeMinus1 = 7 Or PickModeMinus1 = 12) Then
-				MsgBox("数値の後に演算子を介さずにこの関数( " & FmarkMinus1 & " )は連続できません( " & LeftFmarkMinus1 & " " & FmarkMinus1 & " )。", MsgBoxStyle.OkOnly, "数式チェック")
+			If (LeftFmarkMode = 1 Or LeftFmarkMode = 2 Or LeftFmarkMode = 11) And (FmarkMode = 7 Or FmarkMode = 12) Then
+				MsgBox("数値の後に演算子を介さずにこの関数( " & Fmark & " )は連続できません( " & LeftFmark & " " & Fmark & " )。", MsgBoxStyle.OkOnly, "数式チェック")
 				FmCheck = -1
 				Exit Function
 			End If
-			If (s2 = 7 Or s2 = 12) And (PickModeMinus1 = 6 Or PickModeMinus1 = 13) Then
-				MsgBox("これらのの関数は連続できません( " & LeftFmarkMinus1 & " " & FmarkMinus1 & " )。", MsgBoxStyle.OkOnly, "数式チェック")
+			If (LeftFmarkMode = 7 Or LeftFmarkMode = 12) And (FmarkMode = 6 Or FmarkMode = 13) Then
+				MsgBox("これらのの関数は連続できません( " & LeftFmark & " " & Fmark & " )。", MsgBoxStyle.OkOnly, "数式チェック")
 				FmCheck = -1
 				Exit Function
 			End If
-			If (PickModeMinus1 = 7 Or PickModeMinus1 = 12) And (s2 = 6 Or s2 = 13) Then
-				MsgBox("これらのの関数は演算子がなくては連続できません( " & LeftFmarkMinus1 & " " & FmarkMinus1 & " )。", MsgBoxStyle.OkOnly, "数式チェック")
+			If (FmarkMode = 7 Or FmarkMode = 12) And (LeftFmarkMode = 6 Or LeftFmarkMode = 13) Then
+				MsgBox("これらのの関数は演算子がなくては連続できません( " & LeftFmark & " " & Fmark & " )。", MsgBoxStyle.OkOnly, "数式チェック")
 				FmCheck = -1
 				Exit Function
 			End If

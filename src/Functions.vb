@@ -1,7 +1,7 @@
 Friend Class Functions
     Private ReadOnly CBtnCls(20) As CBtnClass       '画面左のボタンクラス11/09
     Private ReadOnly tlTip As New ToolTip           'データ No.65 Add(ヘルプ)
-    Private boCancel As Boolean
+    Private boWriteBack As Boolean
     Private Sub Functions_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim n As Short    '11/09
         Dim cColQueue As New Collection
@@ -147,7 +147,7 @@ Friend Class Functions
     Private Sub cmbCancel_Click(sender As Object, e As EventArgs) Handles cmbCancel.Click
         ' False means the angle unit and inverse choice are not written back. Closing any other
         ' way keeps True and writes them back.
-        Me.boCancel = False
+        Me.boWriteBack = False
         Me.Close()
     End Sub
 
@@ -157,11 +157,11 @@ Friend Class Functions
         cmbRDG.Text = DBigCalculator.lbAngle.Text '元の画面情報をここに引き渡す－１
         cbInverse.Checked = DBigCalculator.cbInverse.Checked '元の画面情報をここに引き渡す－２
         Call Functions_Color()
-        Me.boCancel = True
+        Me.boWriteBack = True
     End Sub
 
     Private Sub Functions_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If boCancel Then
+        If boWriteBack Then
             'この画面で行われた変更を元に返す(dWorksとそしてlbAngleへ)－１
             DBigCalculator.lbAngle.Text = cmbRDG.Text
             'この画面で行われた変更を元に返す(dWorksとそしてcbInverseへ)－２
