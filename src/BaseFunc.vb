@@ -1148,10 +1148,10 @@ Module BaseFunc
         Nsize = x.n
         Cz = New XGFloat(Nsize)
 
-        Dim flag1 As Integer
+        Dim j As Integer
         Dim d As XGFloat, c As New XGFloat(Nsize), p As XGFloat, e As New XGFloat(Nsize), t As New XGFloat(Nsize)
         Dim ct(29) As XGFloat
-        For flag1 = 0 To 29 : ct(flag1) = New XGFloat(Nsize) : Next flag1
+        For j = 0 To 29 : ct(j) = New XGFloat(Nsize) : Next j
 
         c.ReSet(Nsize, 1, 0, 1.0#)
         p = Multipl_RF(x, x) : d = p.Clone() : e.ReSet(Nsize, 1, 0, 2.0#)
@@ -1165,24 +1165,24 @@ Module BaseFunc
 
             ' The factor pairs (2k−1)(2k) are multiplied downward from k = Ia+30, so ct(0) =
             ' (2Ia+60)!/(2Ia)!.
-            For flag1 = 29 To 1 Step -1
-                ct(flag1 - 1) = MultiplD_RF(ct(flag1), (2.0# * (Ia + flag1) - 1.0#) * 2.0# * (Ia + flag1))
-            Next flag1
+            For j = 29 To 1 Step -1
+                ct(j - 1) = MultiplD_RF(ct(j), (2.0# * (Ia + j) - 1.0#) * 2.0# * (Ia + j))
+            Next j
 
             e = Multipl_RF(e, ct(0))  'Division calculation needs to be performed each time.
             Cz = Div_RF(c, e)
 
             ' The sign alternates with the term index Ia+j. ct(30) would be 1, so that
             ' multiplication is skipped.
-            For flag1 = 1 To 30
+            For j = 1 To 30
                 d = Multipl_RF(d, p) : t = Multipl_RF(d, Cz)
-                If flag1 <> 30 Then t = Multipl_RF(t, ct(flag1))
-                If (Ia + flag1) Mod 2 = 0 Then
+                If j <> 30 Then t = Multipl_RF(t, ct(j))
+                If (Ia + j) Mod 2 = 0 Then
                     Cos_RFSub = Add_RF(Cos_RFSub, t)
                 Else
                     Cos_RFSub = Subtract_RF(Cos_RFSub, t)
                 End If
-            Next flag1
+            Next j
             ' Convergence is checked only at block ends. Twenty blocks reach term 601, after which
             ' the flag is set.
             If (Cos_RFSub.e - t.e > 10.0# * (Cos_RFSub.n + 1.9#)) Then Exit For
@@ -1209,11 +1209,11 @@ Module BaseFunc
         Dim x2 As XGFloat
         Nsize = x.n : x2 = New XGFloat(Nsize)
 
-        Dim flag1 As Integer
+        Dim j As Integer
         Dim d As XGFloat, c As New XGFloat(Nsize), p As XGFloat, e As New XGFloat(Nsize), t As XGFloat
         Dim ct(29) As XGFloat
         Sin_RFSub = x.Clone()
-        For flag1 = 0 To 29 : ct(flag1) = New XGFloat(Nsize) : Next flag1
+        For j = 0 To 29 : ct(j) = New XGFloat(Nsize) : Next j
 
         c.ReSet(Nsize, 1, 0, 1.0#)
 
@@ -1228,21 +1228,21 @@ Module BaseFunc
         For Ia = 1 To 600 Step 30
 
             ct(29).ReSet(Nsize, 1, 0, (2.0# * (Ia + 30) * (2.0# * (Ia + 30) + 1.0#)))
-            For flag1 = 29 To 1 Step -1
-                ct(flag1 - 1) = MultiplD_RF(ct(flag1), (2.0# * (Ia + flag1) * (2.0# * (Ia + flag1) + 1.0#)))
-            Next flag1
+            For j = 29 To 1 Step -1
+                ct(j - 1) = MultiplD_RF(ct(j), (2.0# * (Ia + j) * (2.0# * (Ia + j) + 1.0#)))
+            Next j
             e = Multipl_RF(e, ct(0)) 'Division calculation needs to be performed each time.
             x2 = Div_RF(c, e)
 
-            For flag1 = 1 To 30
+            For j = 1 To 30
                 p = Multipl_RF(p, d) : t = Multipl_RF(p, x2)
-                If flag1 <> 30 Then t = Multipl_RF(t, ct(flag1))
-                If (Ia + flag1) Mod 2 = 0 Then
+                If j <> 30 Then t = Multipl_RF(t, ct(j))
+                If (Ia + j) Mod 2 = 0 Then
                     Sin_RFSub = Add_RF(Sin_RFSub, t)
                 Else
                     Sin_RFSub = Subtract_RF(Sin_RFSub, t)
                 End If
-            Next flag1
+            Next j
             If (Sin_RFSub.e - t.e > 10.0# * (Sin_RFSub.n + 1.9#)) Then Exit For 'Judging end with exponent of numerical value
 
         Next Ia
